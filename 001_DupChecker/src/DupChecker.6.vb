@@ -247,7 +247,8 @@ Partial Public Class DupChecker
 
         Dim ctr As Integer = 1
 
-        For Each c As columns In vl_columns
+        ' reset_columns_description numbers the boxes over the columns that are not filter_only.
+        For Each c As columns In vl_columns.Where(Function(t) Not t.filter_only)
             Try
                 ' A missing text box gives Nothing, and the NullReferenceException is swallowed,
                 ' leaving that column's search_value unchanged.
@@ -340,7 +341,7 @@ Partial Public Class DupChecker
 
         If empty_search Then
             Dim dr As DialogResult = MessageBox.Show("This option uses manually entered search values. You have not entered any, are you sure you want to continue?", "Continue", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If dr = Windows.Forms.DialogResult.No Then Exit Sub
+            If dr = System.Windows.Forms.DialogResult.No Then Exit Sub
         End If
 
         Me.GBcancel.Visible = True

@@ -71,11 +71,11 @@ Partial Public Class DupChecker
     ''' </summary>
     Public Shared defaultHeight As Integer
     ''' <summary>
-    ''' This belongs to this form instance only and is Nothing until a source is loaded. Reading it
-    ''' earlier fails.
+    ''' This belongs to this form instance only and stays empty until a source is loaded; the
+    ''' manual search loads it when it has no rows.
     ''' </summary>
-    Private src As System.Data.DataTable
-    Private src2 As System.Data.DataTable
+    Private src As New System.Data.DataTable
+    Private src2 As New System.Data.DataTable
     Private trigGUID As String
     Private sGUID As String
 End Class

@@ -266,8 +266,8 @@ Partial Public Class DupChecker
         AddHandler LLeldedor.LinkClicked, AddressOf gotoeldedor
         reset_columns_description()
         fill_selected_search_values()
-        SetEncodeVowels(False)
-        SetEncodeExact(True)
+        m3global.SetEncodeVowels(False)
+        m3global.SetEncodeExact(True)
         ' trigram is forced on after the saved settings are restored, so any stored trigram value
         ' never survives startup.
         vl_connection.trigram = True

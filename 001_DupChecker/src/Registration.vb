@@ -12,9 +12,9 @@ Public Class Registration
     ''' Shared, so the loaded registration outlives this form and is seen by every Registration
     ''' instance.
     ''' </summary>
-    Public Shared registration As New SeltevanRegistration.seltevan_product_registration
-    Private states As New List(Of SeltevanRegistration.us_state)
-    Private countries As New List(Of SeltevanRegistration.world_country)
+    Public Shared registration As New ZenvaTo.SeltevanRegistration.seltevan_product_registration
+    Private states As New List(Of ZenvaTo.SeltevanRegistration.us_state)
+    Private countries As New List(Of ZenvaTo.SeltevanRegistration.world_country)
 
     Private outmessage As String = ""
     Private othererror As Boolean = False
@@ -42,7 +42,7 @@ Public Class Registration
             End While
             Dim pid As String
             pid = proxy.EndSeltevanWS_get_product_registration(asr)
-            registration = lreg.deserialize_decrypt_class(Of SeltevanRegistration.seltevan_product_registration)(pid, "YOUR_ENCRYPTION_KEY")
+            registration = lreg.deserialize_decrypt_class(Of ZenvaTo.SeltevanRegistration.seltevan_product_registration)(pid, "YOUR_ENCRYPTION_KEY")
             ' InStr returns a nonzero position when "Error" is found, and VB treats that as True.
             If InStr(registration.seltevan_message, "Error") Then
                 outmessage = registration.seltevan_message
@@ -64,9 +64,9 @@ Public Class Registration
                 If ToolStripProgressBar1.Value = 100 Then ToolStripProgressBar1.Value = 0
                 ToolStripProgressBar1.Value = ToolStripProgressBar1.Value + 10
             End While
-            Dim tstates() As SeltevanRegistration.us_state = proxy.EndSeltevanWS_Get_us_states(asr)
+            Dim tstates() As ZenvaTo.SeltevanRegistration.us_state = proxy.EndSeltevanWS_Get_us_states(asr)
             CMBstate.Items.Clear()
-            For Each x As SeltevanRegistration.us_state In tstates
+            For Each x As ZenvaTo.SeltevanRegistration.us_state In tstates
                 states.Add(x)
                 CMBstate.Items.Add(x)
                 If x.state_abbrev = registration.state_code Then
@@ -96,11 +96,11 @@ Public Class Registration
                 If ToolStripProgressBar1.Value = 100 Then ToolStripProgressBar1.Value = 0
                 ToolStripProgressBar1.Value = ToolStripProgressBar1.Value + 10
             End While
-            Dim tcountries() As SeltevanRegistration.world_country = proxy.EndSeltevanWS_Get_world_countries(asr)
+            Dim tcountries() As ZenvaTo.SeltevanRegistration.world_country = proxy.EndSeltevanWS_Get_world_countries(asr)
             countries.Clear()
             CMBcountry.Items.Clear()
             ' Countries are listed by name. States are kept in the order the service returns them.
-            For Each x As SeltevanRegistration.world_country In tcountries.OrderBy(Function(t) t.country_name)
+            For Each x As ZenvaTo.SeltevanRegistration.world_country In tcountries.OrderBy(Function(t) t.country_name)
                 countries.Add(x)
                 CMBcountry.Items.Add(x)
                 If x.country_code = registration.country_code Then
@@ -121,8 +121,8 @@ Public Class Registration
     Private Sub upload_registration()
         Try
             test_and_reset_proxy()
-            Dim country As SeltevanRegistration.world_country = CMBcountry.Items.Item(CMBcountry.SelectedIndex)
-            Dim state As SeltevanRegistration.us_state
+            Dim country As ZenvaTo.SeltevanRegistration.world_country = CMBcountry.Items.Item(CMBcountry.SelectedIndex)
+            Dim state As ZenvaTo.SeltevanRegistration.us_state
             ' With no state selected, registration.state_code keeps the value from the loaded
             ' registration.
             If CMBstate.SelectedIndex > -1 Then
@@ -157,7 +157,7 @@ Public Class Registration
             ToolStripProgressBar1.Value = 0
             Dim msgsresult As String
             msgsresult = proxy.EndSeltevanWS_register_product(asr)
-            Dim tlic As SeltevanRegistration.seltevan_product_registration = li.deserialize_decrypt_class(Of SeltevanRegistration.seltevan_product_registration)(msgsresult, "YOUR_ENCRYPTION_KEY")
+            Dim tlic As ZenvaTo.SeltevanRegistration.seltevan_product_registration = li.deserialize_decrypt_class(Of ZenvaTo.SeltevanRegistration.seltevan_product_registration)(msgsresult, "YOUR_ENCRYPTION_KEY")
             ' InStr is 1-based and returns 0 when the text is absent, so "< 1" means the message
             ' holds no "Error". Success also needs the server to return a registration id above
             ' zero.
@@ -213,7 +213,7 @@ Public Class Registration
                     ToolStripProgressBar1.Value = 0
                     Dim msgsresult As String
                     msgsresult = proxy.EndSeltevanWS_deauthorize_product(asr)
-                    Dim tlic As SeltevanRegistration.seltevan_product_registration = lreg.deserialize_decrypt_class(Of SeltevanRegistration.seltevan_product_registration)(msgsresult, "YOUR_ENCRYPTION_KEY")
+                    Dim tlic As ZenvaTo.SeltevanRegistration.seltevan_product_registration = lreg.deserialize_decrypt_class(Of ZenvaTo.SeltevanRegistration.seltevan_product_registration)(msgsresult, "YOUR_ENCRYPTION_KEY")
                     ' A successful deactivation comes back with registration_id set to 0. Success
                     ' here is the reverse of the registration check.
                     If InStr(tlic.seltevan_message, "Error") < 1 AndAlso tlic.registration_id = 0 Then
@@ -254,7 +254,7 @@ Public Class Registration
     End Sub
     Private Sub CMBcountry_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBcountry.SelectedIndexChanged
         If CMBcountry.SelectedIndex > -1 Then
-            Dim country As SeltevanRegistration.world_country = CMBcountry.Items.Item(CMBcountry.SelectedIndex)
+            Dim country As ZenvaTo.SeltevanRegistration.world_country = CMBcountry.Items.Item(CMBcountry.SelectedIndex)
             If Not country.country_code.Trim = "US" Then
                 LBstate2.Visible = False
                 CMBstate.Text = "N/A"
@@ -332,7 +332,7 @@ Public Class Registration
         othererror = False
         ToolStripStatusLabel1.Text = ""
         ToolStripStatusLabel1.BackColor = Color.Gray
-        Dim country As SeltevanRegistration.world_country
+        Dim country As ZenvaTo.SeltevanRegistration.world_country
         ' Every validator shares ee and only ever sets Cancel to True, so the chain stops at the
         ' first failing field. ErrorProvider1.Clear() removes every control's error, so at most
         ' one error icon is shown at a time.

@@ -20,7 +20,7 @@ Public Class articles
                 'get it on the next round
             End Try
         Else
-            error_log.Add("can not find \data\articles.txt")
+            DupChecker.error_log.Add("can not find \data\articles.txt")
         End If
 
     End Sub

@@ -22,7 +22,7 @@ Public Class custom
                 'get it on the next round
             End Try
         Else
-            error_log.Add("can not find \data\custom.txt")
+            DupChecker.error_log.Add("can not find \data\custom.txt")
         End If
     End Sub
 End Class

@@ -144,7 +144,7 @@ Public Class flatfile
                 End If
             Loop
             strmrdr.Close()
-            Dim listarray As String(,) = DupChecker.util.listToArray(ar)
+            Dim listarray As String(,) = util.listToArray(ar)
             ar.Clear()
             ar = Nothing
             Return listarray

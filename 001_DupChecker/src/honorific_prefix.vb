@@ -20,7 +20,7 @@ Public Class honorific_prefix
                 'get it on the next round
             End Try
         Else
-            error_log.Add("can not find \data\honorific.txt")
+            DupChecker.error_log.Add("can not find \data\honorific.txt")
         End If
     End Sub
 End Class

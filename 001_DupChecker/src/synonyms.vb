@@ -31,7 +31,7 @@ Public Class synonyms
                 'get it on the next round
             End Try
         Else
-            error_log.Add("can not find \data\synonyms.txt")
+            DupChecker.error_log.Add("can not find \data\synonyms.txt")
         End If
     End Sub
 

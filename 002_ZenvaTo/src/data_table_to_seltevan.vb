@@ -33,7 +33,7 @@ Public Class data_table_to_seltevan
                                           seltevan_con.skip_first_record, number_of_records)
             Case "F"
                 dt = flatfile.return_ff_data(seltevan_con.file_name, seltevan_con.skip_first_record, seltevan_con.delimiter_type, _
-                                          seltevan_con.text_qualifier, number_of_records, vl_connection.firstLineNumberInATextFile)
+                                          seltevan_con.text_qualifier, number_of_records, seltevan_con.firstLineNumberInATextFile)
             Case "O"
                 dt = seltevan_odbc.return_odbc_data(seltevan_con, number_of_records, testonly)
             Case "A"
@@ -54,6 +54,29 @@ Public Class data_table_to_seltevan
     End Function
 
     ''' <summary>
+    ''' Runs get_data on a pool thread while the calling thread moves the bar, and hands its table
+    ''' back in dt.
+    ''' </summary>
+    Public Shared Sub ar(ByVal seltevan_con As exisf040, ByRef TSP As ToolStripProgressBar, ByRef dt As DataTable, ByVal number_of_records As Integer, _
+                ByVal step_number As Integer, ByVal testonly As Boolean)
+        Dim d As New get_data_background(AddressOf get_data)
+        Dim Callink As IAsyncResult = d.BeginInvoke(seltevan_con, number_of_records, step_number, testonly, Nothing, Nothing)
+        TSP.Minimum = 0
+        TSP.Maximum = 100
+        TSP.Value = 0
+        While Not Callink.IsCompleted
+            Threading.Thread.Sleep(120)
+            If TSP.Value = 100 Then
+                TSP.Value = 0
+            End If
+            TSP.Value = TSP.Value + 10
+        End While
+        TSP.Value = 0
+        dt = d.EndInvoke(Callink)
+        Callink.AsyncWaitHandle.Close()
+    End Sub
+
+    ''' <summary>
     ''' Unlike get_data, an unknown type letter returns Nothing rather than an empty result.
     ''' </summary>
     Public Shared Function get_data_array(ByVal seltevan_con As exisf040, ByVal number_of_records As Integer, Optional ByVal step_number As Integer = 2, Optional ByVal testonly As Boolean = True) As String(,)
@@ -61,7 +84,7 @@ Public Class data_table_to_seltevan
             Case "E"
                 Return seltevan_excel.return_excel_data_array(seltevan_con.file_name, seltevan_con.worksheet, seltevan_con.worksheet_columns, seltevan_con.skip_first_record, number_of_records)
             Case "F"
-                Return flatfile.return_ff_data_array(seltevan_con.file_name, seltevan_con.skip_first_record, seltevan_con.delimiter_type, seltevan_con.text_qualifier, number_of_records, vl_connection.firstLineNumberInATextFile)
+                Return flatfile.return_ff_data_array(seltevan_con.file_name, seltevan_con.skip_first_record, seltevan_con.delimiter_type, seltevan_con.text_qualifier, number_of_records, seltevan_con.firstLineNumberInATextFile)
             Case "O"
                 Return seltevan_odbc.return_odbc_data_array(seltevan_con, number_of_records, testonly)
             Case "A"

@@ -19,8 +19,8 @@ Namespace SeltevanRegistration
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute()>  _
     Public Class SeltevanRegistrationClient
-        Inherits System.ServiceModel.ClientBase(Of DupChecker.SeltevanRegistration.ISeltevanRegistration)
-        Implements DupChecker.SeltevanRegistration.ISeltevanRegistration
+        Inherits System.ServiceModel.ClientBase(Of Global.DupChecker.SeltevanRegistration.ISeltevanRegistration)
+        Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration
         
         ''' <summary>
         ''' Reads the single endpoint configured for this contract from the application config file.
@@ -176,7 +176,7 @@ Namespace SeltevanRegistration
         
         Public Event SeltevanWS_dummy_errorCompleted As System.EventHandler(Of SeltevanWS_dummy_errorCompletedEventArgs)
         
-        Public Function test_wcf_service(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.test_wcf_service
+        Public Function test_wcf_service(ByVal value As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.test_wcf_service
             ' Blocks the calling thread until the service replies or the binding timeout expires.
             ' Run from a Windows Forms event handler, this freezes the UI for that whole time.
             ' Service faults and transport failures surface here as exceptions on the caller's
@@ -190,7 +190,7 @@ Namespace SeltevanRegistration
         ''' Advanced only hides the member from IntelliSense; it is still public.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function Begintest_wcf_service(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.Begintest_wcf_service
+        Public Function Begintest_wcf_service(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.Begintest_wcf_service
             Return MyBase.Channel.Begintest_wcf_service(value, callback, asyncState)
         End Function
         
@@ -199,7 +199,7 @@ Namespace SeltevanRegistration
         ''' completed.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function Endtest_wcf_service(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.Endtest_wcf_service
+        Public Function Endtest_wcf_service(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.Endtest_wcf_service
             Return MyBase.Channel.Endtest_wcf_service(result)
         End Function
         
@@ -269,17 +269,17 @@ Namespace SeltevanRegistration
         ''' Sends a single string and returns a single string. Any structure inside either one is
         ''' agreed with the service, not enforced by this proxy.
         ''' </summary>
-        Public Function getLatestVersion(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.getLatestVersion
+        Public Function getLatestVersion(ByVal value As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.getLatestVersion
             Return MyBase.Channel.getLatestVersion(value)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BegingetLatestVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetLatestVersion
+        Public Function BegingetLatestVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetLatestVersion
             Return MyBase.Channel.BegingetLatestVersion(value, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndgetLatestVersion(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetLatestVersion
+        Public Function EndgetLatestVersion(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetLatestVersion
             Return MyBase.Channel.EndgetLatestVersion(result)
         End Function
         
@@ -327,17 +327,17 @@ Namespace SeltevanRegistration
         ''' Blocks until the service answers. The result comes back as one string, and splitting it
         ''' into date and version is left to the caller.
         ''' </summary>
-        Public Function getMachineExpirationDateAndVersion(ByVal value As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.getMachineExpirationDateAndVersion
+        Public Function getMachineExpirationDateAndVersion(ByVal value As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.getMachineExpirationDateAndVersion
             Return MyBase.Channel.getMachineExpirationDateAndVersion(value)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BegingetMachineExpirationDateAndVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetMachineExpirationDateAndVersion
+        Public Function BegingetMachineExpirationDateAndVersion(ByVal value As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BegingetMachineExpirationDateAndVersion
             Return MyBase.Channel.BegingetMachineExpirationDateAndVersion(value, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndgetMachineExpirationDateAndVersion(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetMachineExpirationDateAndVersion
+        Public Function EndgetMachineExpirationDateAndVersion(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndgetMachineExpirationDateAndVersion
             Return MyBase.Channel.EndgetMachineExpirationDateAndVersion(result)
         End Function
         
@@ -381,17 +381,17 @@ Namespace SeltevanRegistration
         ''' CompositeType is sent and received as a data contract. Members not known to both sides
         ''' are not carried through.
         ''' </summary>
-        Public Function GetDataUsingDataContract(ByVal composite As CompositeType) As CompositeType Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.GetDataUsingDataContract
+        Public Function GetDataUsingDataContract(ByVal composite As CompositeType) As CompositeType Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.GetDataUsingDataContract
             Return MyBase.Channel.GetDataUsingDataContract(composite)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginGetDataUsingDataContract(ByVal composite As CompositeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginGetDataUsingDataContract
+        Public Function BeginGetDataUsingDataContract(ByVal composite As CompositeType, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginGetDataUsingDataContract
             Return MyBase.Channel.BeginGetDataUsingDataContract(composite, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndGetDataUsingDataContract(ByVal result As System.IAsyncResult) As CompositeType Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndGetDataUsingDataContract
+        Public Function EndGetDataUsingDataContract(ByVal result As System.IAsyncResult) As CompositeType Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndGetDataUsingDataContract
             Return MyBase.Channel.EndGetDataUsingDataContract(result)
         End Function
         
@@ -436,17 +436,17 @@ Namespace SeltevanRegistration
         ''' Returns an array of us_state deserialized from the reply. It takes no arguments, so its
         ''' Async form builds no argument array.
         ''' </summary>
-        Public Function SeltevanWS_Get_us_states() As us_state() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_us_states
+        Public Function SeltevanWS_Get_us_states() As us_state() Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_us_states
             Return MyBase.Channel.SeltevanWS_Get_us_states
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_Get_us_states(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_us_states
+        Public Function BeginSeltevanWS_Get_us_states(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_us_states
             Return MyBase.Channel.BeginSeltevanWS_Get_us_states(callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_Get_us_states(ByVal result As System.IAsyncResult) As us_state() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_us_states
+        Public Function EndSeltevanWS_Get_us_states(ByVal result As System.IAsyncResult) As us_state() Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_us_states
             Return MyBase.Channel.EndSeltevanWS_Get_us_states(result)
         End Function
         
@@ -497,17 +497,17 @@ Namespace SeltevanRegistration
         ''' Returns an array of world_country from the reply. Like the states list, it takes no
         ''' arguments.
         ''' </summary>
-        Public Function SeltevanWS_Get_world_countries() As world_country() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_world_countries
+        Public Function SeltevanWS_Get_world_countries() As world_country() Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_Get_world_countries
             Return MyBase.Channel.SeltevanWS_Get_world_countries
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_Get_world_countries(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_world_countries
+        Public Function BeginSeltevanWS_Get_world_countries(ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_Get_world_countries
             Return MyBase.Channel.BeginSeltevanWS_Get_world_countries(callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_Get_world_countries(ByVal result As System.IAsyncResult) As world_country() Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_world_countries
+        Public Function EndSeltevanWS_Get_world_countries(ByVal result As System.IAsyncResult) As world_country() Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_Get_world_countries
             Return MyBase.Channel.EndSeltevanWS_Get_world_countries(result)
         End Function
         
@@ -554,17 +554,17 @@ Namespace SeltevanRegistration
         ''' <summary>
         ''' The key and the integer ID are sent as separate message parts. The reply is one string.
         ''' </summary>
-        Public Function SeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_get_product_registration
+        Public Function SeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_get_product_registration
             Return MyBase.Channel.SeltevanWS_get_product_registration(seltevan_key, registration_id)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_get_product_registration
+        Public Function BeginSeltevanWS_get_product_registration(ByVal seltevan_key As String, ByVal registration_id As Integer, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_get_product_registration
             Return MyBase.Channel.BeginSeltevanWS_get_product_registration(seltevan_key, registration_id, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_get_product_registration(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_get_product_registration
+        Public Function EndSeltevanWS_get_product_registration(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_get_product_registration
             Return MyBase.Channel.EndSeltevanWS_get_product_registration(result)
         End Function
         
@@ -618,17 +618,17 @@ Namespace SeltevanRegistration
         ''' Takes the key and returns a seltevan_product_registration data contract rather than a
         ''' string.
         ''' </summary>
-        Public Function SeltevanWS_placeholder(ByVal seltevan_key As String) As seltevan_product_registration Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholder
+        Public Function SeltevanWS_placeholder(ByVal seltevan_key As String) As seltevan_product_registration Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholder
             Return MyBase.Channel.SeltevanWS_placeholder(seltevan_key)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_placeholder(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholder
+        Public Function BeginSeltevanWS_placeholder(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholder
             Return MyBase.Channel.BeginSeltevanWS_placeholder(seltevan_key, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_placeholder(ByVal result As System.IAsyncResult) As seltevan_product_registration Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholder
+        Public Function EndSeltevanWS_placeholder(ByVal result As System.IAsyncResult) As seltevan_product_registration Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholder
             Return MyBase.Channel.EndSeltevanWS_placeholder(result)
         End Function
         
@@ -671,17 +671,17 @@ Namespace SeltevanRegistration
         ''' <summary>
         ''' Takes the key and returns a MachineProductUsage data contract.
         ''' </summary>
-        Public Function SeltevanWS_placeholderForMachine(ByVal seltevan_key As String) As MachineProductUsage Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholderForMachine
+        Public Function SeltevanWS_placeholderForMachine(ByVal seltevan_key As String) As MachineProductUsage Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_placeholderForMachine
             Return MyBase.Channel.SeltevanWS_placeholderForMachine(seltevan_key)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_placeholderForMachine(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholderForMachine
+        Public Function BeginSeltevanWS_placeholderForMachine(ByVal seltevan_key As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_placeholderForMachine
             Return MyBase.Channel.BeginSeltevanWS_placeholderForMachine(seltevan_key, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_placeholderForMachine(ByVal result As System.IAsyncResult) As MachineProductUsage Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholderForMachine
+        Public Function EndSeltevanWS_placeholderForMachine(ByVal result As System.IAsyncResult) As MachineProductUsage Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_placeholderForMachine
             Return MyBase.Channel.EndSeltevanWS_placeholderForMachine(result)
         End Function
         
@@ -724,17 +724,17 @@ Namespace SeltevanRegistration
         ''' Two strings go out and one string comes back. The order is inreg first, then
         ''' product_code.
         ''' </summary>
-        Public Function SeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_register_product
+        Public Function SeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_register_product
             Return MyBase.Channel.SeltevanWS_register_product(inreg, product_code)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_register_product
+        Public Function BeginSeltevanWS_register_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_register_product
             Return MyBase.Channel.BeginSeltevanWS_register_product(inreg, product_code, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_register_product(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_register_product
+        Public Function EndSeltevanWS_register_product(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_register_product
             Return MyBase.Channel.EndSeltevanWS_register_product(result)
         End Function
         
@@ -782,17 +782,17 @@ Namespace SeltevanRegistration
         ''' <summary>
         ''' Takes the same two strings in the same order as SeltevanWS_register_product.
         ''' </summary>
-        Public Function SeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_deauthorize_product
+        Public Function SeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_deauthorize_product
             Return MyBase.Channel.SeltevanWS_deauthorize_product(inreg, product_code)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_deauthorize_product
+        Public Function BeginSeltevanWS_deauthorize_product(ByVal inreg As String, ByVal product_code As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_deauthorize_product
             Return MyBase.Channel.BeginSeltevanWS_deauthorize_product(inreg, product_code, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_deauthorize_product(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_deauthorize_product
+        Public Function EndSeltevanWS_deauthorize_product(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_deauthorize_product
             Return MyBase.Channel.EndSeltevanWS_deauthorize_product(result)
         End Function
         
@@ -840,17 +840,17 @@ Namespace SeltevanRegistration
         ''' The error is sent as one free-form string, unlike SeltevanWS_dummy_error, which takes a
         ''' typed errorTbl.
         ''' </summary>
-        Public Function SeltevanWS_report_error(ByVal inError As String) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_report_error
+        Public Function SeltevanWS_report_error(ByVal inError As String) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_report_error
             Return MyBase.Channel.SeltevanWS_report_error(inError)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_report_error(ByVal inError As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_report_error
+        Public Function BeginSeltevanWS_report_error(ByVal inError As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_report_error
             Return MyBase.Channel.BeginSeltevanWS_report_error(inError, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_report_error(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_report_error
+        Public Function EndSeltevanWS_report_error(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_report_error
             Return MyBase.Channel.EndSeltevanWS_report_error(result)
         End Function
         
@@ -897,17 +897,17 @@ Namespace SeltevanRegistration
         ''' Takes an errorTbl data contract instead of a string. Its Async form packs that object at
         ''' index 0.
         ''' </summary>
-        Public Function SeltevanWS_dummy_error(ByVal inError As errorTbl) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_dummy_error
+        Public Function SeltevanWS_dummy_error(ByVal inError As errorTbl) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.SeltevanWS_dummy_error
             Return MyBase.Channel.SeltevanWS_dummy_error(inError)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function BeginSeltevanWS_dummy_error(ByVal inError As errorTbl, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_dummy_error
+        Public Function BeginSeltevanWS_dummy_error(ByVal inError As errorTbl, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.BeginSeltevanWS_dummy_error
             Return MyBase.Channel.BeginSeltevanWS_dummy_error(inError, callback, asyncState)
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function EndSeltevanWS_dummy_error(ByVal result As System.IAsyncResult) As String Implements DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_dummy_error
+        Public Function EndSeltevanWS_dummy_error(ByVal result As System.IAsyncResult) As String Implements Global.DupChecker.SeltevanRegistration.ISeltevanRegistration.EndSeltevanWS_dummy_error
             Return MyBase.Channel.EndSeltevanWS_dummy_error(result)
         End Function
         
