@@ -34,12 +34,11 @@ Partial Class AdvancedOptions
         '
         'LBinfo
         '
-        Me.LBinfo.AutoSize = True
         Me.LBinfo.Location = New System.Drawing.Point(13, 9)
+        Me.LBinfo.Size = New System.Drawing.Size(990, 32)
         Me.LBinfo.Name = "LBinfo"
         Me.LBinfo.TabIndex = 0
         Me.LBinfo.Text = "How each selected column is cleaned before it is compared. A positive number of matching characters requires that many equal first characters; a negative one leaves out records whose first characters are equal."
-        Me.LBinfo.MaximumSize = New System.Drawing.Size(980, 40)
         '
         'Panel1
         '

@@ -2252,6 +2252,7 @@ Partial Class DupChecker
         '
         Me.TBvalue.Location = New System.Drawing.Point(223, 74)
         Me.TBvalue.Mask = "000"
+        Me.TBvalue.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.TBvalue.Name = "TBvalue"
         Me.TBvalue.Size = New System.Drawing.Size(24, 20)
         Me.TBvalue.TabIndex = 5

@@ -84,6 +84,13 @@ Namespace Ascend.Windows.Forms
             End Set
         End Property
 
+        ''' <summary>The size a designer leaves unset: one line of bold caption text.</summary>
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(170, 26)
+            End Get
+        End Property
+
         Protected Overridable ReadOnly Property PaintHigh As Color
             Get
                 Return _high
