@@ -19,6 +19,10 @@ Public Class FindDuplicates
     ''' matching columns.
     ''' </summary>
     Dim color_columns As New List(Of Integer)
+    ''' <summary>
+    ''' Set by run_batch: the run is the batch runner's, so nobody is asked anything at its end.
+    ''' </summary>
+    Dim batch_mode As Boolean
 
     Public Sub New(ByVal dc As DupChecker)
         main_form = dc
@@ -230,7 +234,7 @@ Public Class FindDuplicates
             ' Row 0 of the array is the header and records start at row 1. get_data_array reports
             ' failure with ERROR or EMPTY in cell (0,0) and the message in (0,1). The throw lands
             ' in the Catch below, which logs it.
-            Dim srcarr As String(,) = data_table_to_seltevan.get_data_array(DupChecker.vl_connection, 0, 2, False)
+            Dim srcarr As String(,) = data_table_to_seltevan.get_data_array(DupChecker.vl_connection, y, 2, False)
             If srcarr Is Nothing Or srcarr(0, 0) = "ERROR" Or srcarr(0, 0) = "EMPTY" Then Throw New ArgumentException(srcarr(0, 1))
 
 
@@ -745,9 +749,9 @@ end_display:
             total_time = total_time Mod 60
 
             If DupChecker.vl_connection.output_to = "F" Then
-                Dim result As DialogResult = MessageBox.Show("Duplicate check completed! Open file in Notepad?", _
+                Dim result As DialogResult = If(batch_mode, DialogResult.No, MessageBox.Show("Duplicate check completed! Open file in Notepad?", _
                                            "Open in notepad?", _
-                                           MessageBoxButtons.YesNo)
+                                           MessageBoxButtons.YesNo))
                 If result = DialogResult.Yes Then
                     Dim p1 As Process = New Process
                     p1.StartInfo.FileName = "Notepad.exe"
@@ -788,6 +792,16 @@ end_display:
         End Try
         reset_status_button()
 
+    End Sub
+    ''' <summary>
+    ''' The batch runner's way into this run: the options and record limit of its command line,
+    ''' the run itself on the calling thread, and no question when it ends.
+    ''' </summary>
+    Public Sub run_batch(ByVal include_options As Boolean, ByVal max_records As String)
+        batch_mode = True
+        CBoptions.Checked = include_options
+        TBmaxrecs.Text = max_records
+        BackgroundWorker1_DoWork(BackgroundWorker1, New System.ComponentModel.DoWorkEventArgs(Nothing))
     End Sub
     Private Sub reset_status_button()
         If DupChecker.error_log.Count > 0 Then

@@ -248,6 +248,7 @@ Partial Class FindDuplicatesBatch
         '
         Me.TBthreads.Location = New System.Drawing.Point(134, 22)
         Me.TBthreads.Mask = "00"
+        Me.TBthreads.PromptChar = Global.Microsoft.VisualBasic.ChrW(32)
         Me.TBthreads.Name = "TBthreads"
         Me.TBthreads.Size = New System.Drawing.Size(24, 20)
         Me.TBthreads.TabIndex = 21

@@ -359,12 +359,12 @@ Public Class FindDuplicatesBatch
                 Dim xml_serializer_body As New Xml.Serialization.XmlSerializer(GetType(List(Of columns)))
                 Dim sw_writer_body As New StringWriter()
                 xml_serializer_body.Serialize(sw_writer_body, DupChecker.vl_columns)
-                SW_Data.WriteLine(Replace(sw_writer_body.ToString, vbCrLf, ""))
+                SW_Data.WriteLine(Replace(Replace(sw_writer_body.ToString, vbCrLf, ""), vbLf, ""))
 
                 Dim xml_serializer_body2 As New Xml.Serialization.XmlSerializer(GetType(List(Of columns)))
                 Dim sw_writer_body2 As New StringWriter()
                 xml_serializer_body.Serialize(sw_writer_body2, DupChecker.vl_displayed_columns)
-                SW_Data.WriteLine(Replace(sw_writer_body2.ToString, vbCrLf, ""))
+                SW_Data.WriteLine(Replace(Replace(sw_writer_body2.ToString, vbCrLf, ""), vbLf, ""))
 
                 SW_Data.Close()
 

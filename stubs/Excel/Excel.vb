@@ -51,15 +51,12 @@ Namespace Microsoft.Office.Interop.Excel
                              Optional IgnoreReadOnlyRecommended As Object = Nothing, Optional Origin As Object = Nothing, Optional Delimiter As Object = Nothing,
                              Optional Editable As Object = Nothing, Optional Notify As Object = Nothing, Optional Converter As Object = Nothing,
                              Optional AddToMru As Object = Nothing, Optional Local As Object = Nothing, Optional CorruptLoad As Object = Nothing) As Workbook
-            Dim book As XLWorkbook
-            If Path.GetExtension(Filename).ToLowerInvariant() = ".xls" Then
-                book = ReadXls(Filename)
-            Else
-                Using stream As New FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-                    book = New XLWorkbook(stream)
-                End Using
-            End If
-            Return Track(New Workbook(book))
+            ' A workbook is told by its content, as Excel does: a zip package is .xlsx, else legacy .xls.
+            Using stream As New FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                Dim zip As Boolean = stream.ReadByte() = AscW("P"c) AndAlso stream.ReadByte() = AscW("K"c)
+                stream.Position = 0
+                Return Track(New Workbook(If(zip, New XLWorkbook(stream), ReadXls(stream))))
+            End Using
         End Function
 
         Public Function Add(Optional Template As Object = Nothing) As Workbook
@@ -75,22 +72,20 @@ Namespace Microsoft.Office.Interop.Excel
         End Function
 
         ''' <summary>Copies every sheet of a legacy .xls file, cell by cell, into a new workbook.</summary>
-        Private Shared Function ReadXls(fileName As String) As XLWorkbook
+        Private Shared Function ReadXls(stream As Stream) As XLWorkbook
             Dim book As New XLWorkbook()
-            Using stream As New FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-                Using reader = ExcelDataReader.ExcelReaderFactory.CreateBinaryReader(stream)
-                    Do
-                        Dim sheet = book.AddWorksheet(reader.Name)
-                        Dim row = 0
-                        While reader.Read()
-                            row += 1
-                            For col = 0 To reader.FieldCount - 1
-                                Dim v = reader.GetValue(col)
-                                If v IsNot Nothing Then sheet.Cell(row, col + 1).Value = v
-                            Next
-                        End While
-                    Loop While reader.NextResult()
-                End Using
+            Using reader = ExcelDataReader.ExcelReaderFactory.CreateBinaryReader(stream)
+                Do
+                    Dim sheet = book.AddWorksheet(reader.Name)
+                    Dim row = 0
+                    While reader.Read()
+                        row += 1
+                        For col = 0 To reader.FieldCount - 1
+                            Dim v = reader.GetValue(col)
+                            If v IsNot Nothing Then sheet.Cell(row, col + 1).Value = v
+                        Next
+                    End While
+                Loop While reader.NextResult()
             End Using
             Return book
         End Function
@@ -111,8 +106,11 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
+        ''' <summary>Saves as an .xlsx package whatever the name's extension, as Excel does without a FileFormat.</summary>
         Public Sub SaveAs(Filename As Object, Optional FileFormat As Object = Nothing)
-            Book.SaveAs(CStr(Filename))
+            Using stream As New FileStream(CStr(Filename), FileMode.Create)
+                Book.SaveAs(stream)
+            End Using
         End Sub
 
         Public Sub Close(Optional SaveChanges As Object = Nothing)
