@@ -168,10 +168,10 @@ Public Class Registration
                 Dim lreg As New registry
                 ' These four registry values and the DupChecker.PG fields below are set together.
                 ' After a deactivation the same values become id 0 and an empty key.
-                lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan1", tlic.registration_id.ToString, True)
-                lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan2", tlic.seltevan_key, True)
-                lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan3", tlic.date_expires.ToString, True)
-                lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan4", "0", True)
+                lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan1", tlic.registration_id.ToString, True)
+                lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan2", tlic.seltevan_key, True)
+                lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan3", tlic.date_expires.ToString, True)
+                lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan4", "0", True)
 
                 DupChecker.PGexiskey = tlic.seltevan_key
                 DupChecker.PGregistrationid = tlic.registration_id
@@ -220,10 +220,10 @@ Public Class Registration
 
 
                         ToolStripStatusLabel1.BackColor = Color.AliceBlue
-                        lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan1", tlic.registration_id.ToString, True)
-                        lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan2", "", True)
-                        lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan3", tlic.date_expires.ToString, True)
-                        lreg.write_registry_valye("SOFTWARE\exisone.com\dupchecker\outlook\", "_seltevan4", "0", True)
+                        lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan1", tlic.registration_id.ToString, True)
+                        lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan2", "", True)
+                        lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan3", tlic.date_expires.ToString, True)
+                        lreg.write_registry_valye(DupChecker.CNSTregistryhive, "_seltevan4", "0", True)
 
                         DupChecker.PGexiskey = ""
                         DupChecker.PGregistrationid = tlic.registration_id

@@ -1,0 +1,54 @@
+''' <summary>
+''' Find duplicates: FindDuplicates' own run, as the batch runner starts it, to a flat file, and
+''' the rules under it.
+''' </summary>
+Public Class FindDuplicatesTests
+    ' Two planted groups among people who are all different; a trial run writes at most five
+    ' records, so the two groups fit.
+    Private Shared ReadOnly people As String() = {"Alice Abbott,Hull", "Mr John Smith,Leeds", "Brian Barker,York", "Catherine Hargreaves,Bath",
+        "Derek Dawson,Ely", "Jon Smyth,Leeds", "Emma Ellison,Crewe", "Kathryn Hargreaves,Bath", "Frank Fletcher,Stoke", "Grace Garrison,Poole"}
+
+    ''' <summary>Runs find duplicates on Name and returns the groups written, as sorted name lists.</summary>
+    Private Shared Function groups_found(ByVal file_name As String, ByVal threads As Integer, Optional ByVal max_records As String = "ALL",
+                                         Optional ByVal city_filter As String = "") As List(Of String)
+        use_flat_file(file_name)
+        Dim con = Global.DupChecker.DupChecker.vl_connection
+        con.number_of_threads = threads
+        con.trackball_field = 10
+        con.output_file_name = Path.GetTempFileName()
+        Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 1, .col_name = "Name", .search_value = "", .ignore_case = True,
+            .remove_honorific_prefixes = True, .remove_punctuation = True, .remove_synonyms = True, .use_phonetic = True})
+        If city_filter <> "" Then Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 2, .col_name = "City", .filter_only = True, .filter_value = city_filter})
+        Global.DupChecker.DupChecker.vl_displayed_columns.Add(New columns With {.col_number = 1, .col_name = "Name"})
+        Dim run As New FindDuplicates(main_window)
+        con.output_delimiter = ","c
+        run.run_batch(False, max_records)
+        ' Lines are "group,approximation,name"; groups are separated by blank lines.
+        Dim lines = File.ReadAllLines(con.output_file_name).Skip(1).Where(Function(l) l.Contains(",")).Select(Function(l) l.Split(","c))
+        Return lines.GroupBy(Function(f) f(0)).Select(Function(g) String.Join("|", g.Select(Function(f) f(2)).OrderBy(Function(n) n))).OrderBy(Function(g) g).ToList
+    End Function
+
+    <Fact>
+    Public Sub Planted_near_duplicates_come_out_grouped_whatever_the_threads()
+        Dim f As String = people_file(people)
+        Dim expected As String() = {"Catherine Hargreaves|Kathryn Hargreaves", "Jon Smyth|Mr John Smith"}
+        Assert.Equal(expected, groups_found(f, 1))
+        Assert.Equal(expected, groups_found(f, 4))
+    End Sub
+
+    <Fact>
+    Public Sub Filters_and_the_record_limit_narrow_what_is_read()
+        Dim f As String = people_file(people)
+        Assert.Equal({"Jon Smyth|Mr John Smith"}, groups_found(f, 2, city_filter:="L*"))
+        ' Only the first six records are read: the second Hargreaves is left out.
+        Assert.Equal({"Jon Smyth|Mr John Smith"}, groups_found(f, 2, max_records:="6"))
+    End Sub
+
+    <Fact>
+    Public Sub Rows_are_ordered_by_one_column_ignoring_case_and_keeping_equal_rows_in_order()
+        Dim rows As String(,) = {{"Name"}, {"smith"}, {"Adams"}, {"Smith"}, {"baker"}}
+        Dim indices As Integer() = {1, 2, 3, 4}
+        Array.Sort(indices, New rectangularComparer(rows, 0))
+        Assert.Equal({2, 4, 1, 3}, indices)
+    End Sub
+End Class
