@@ -8,7 +8,7 @@ Public Class seltevan_odbc
     Private Const SQL_FETCH_NEXT As Integer = 1
 
     Private Declare Function SQLDataSources Lib "ODBC32.DLL" _
-            (ByVal henv As Integer, _
+            (ByVal henv As IntPtr, _
             ByVal fDirection As Int16, _
             ByVal szDSN As String, _
             ByVal cbDSNMax As Int16, _
@@ -18,7 +18,7 @@ Public Class seltevan_odbc
             ByRef pcbDescription As Int16) _
     As Int16
 
-    Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As Integer) As Int16
+    Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As IntPtr) As Int16
 
     Public Shared Sub brirera_test()
         Dim Result As Int16
@@ -26,7 +26,7 @@ Public Class seltevan_odbc
         Dim Desc As String
         Dim DSNLen As Int16
         Dim DescLen As Int16
-        Dim henv As Integer
+        Dim henv As IntPtr
 
         ' SQLAllocEnv returns -1 on failure, and then nothing is listed.
         If SQLAllocEnv(henv) <> -1 Then
@@ -67,7 +67,7 @@ Public Class seltevan_odbc
         Dim Desc As String
         Dim DSNLen As Int16
         Dim DescLen As Int16
-        Dim henv As Integer
+        Dim henv As IntPtr
 
         If SQLAllocEnv(henv) <> -1 Then
             Do Until Result <> SQL_SUCCESS
