@@ -85,6 +85,61 @@ Public Class seltevan_odbc
         End If
         Return dsnList
     End Function
+
+    Private Declare Function SQLAllocHandle Lib "ODBC32.DLL" (ByVal HandleType As Int16, ByVal InputHandle As IntPtr, ByRef OutputHandle As IntPtr) As Int16
+    Private Declare Function SQLSetEnvAttr Lib "ODBC32.DLL" (ByVal henv As IntPtr, ByVal Attribute As Int32, ByVal Value As IntPtr, ByVal StringLength As Int32) As Int16
+    Private Declare Function SQLDriverConnect Lib "ODBC32.DLL" (ByVal hdbc As IntPtr, ByVal hwnd As IntPtr, ByVal szConnStrIn As String, ByVal cbConnStrIn As Int16,
+        ByVal szConnStrOut As Byte(), ByVal cbConnStrOutMax As Int16, ByRef pcbConnStrOut As Int16, ByVal fDriverCompletion As UInt16) As Int16
+    Private Declare Function SQLTables Lib "ODBC32.DLL" (ByVal hstmt As IntPtr, ByVal szCatalogName As IntPtr, ByVal cbCatalogName As Int16, ByVal szSchemaName As IntPtr,
+        ByVal cbSchemaName As Int16, ByVal szTableName As IntPtr, ByVal cbTableName As Int16, ByVal szTableType As String, ByVal cbTableType As Int16) As Int16
+    Private Declare Function SQLFetch Lib "ODBC32.DLL" (ByVal hstmt As IntPtr) As Int16
+    Private Declare Function SQLGetData Lib "ODBC32.DLL" (ByVal hstmt As IntPtr, ByVal ColumnNumber As UInt16, ByVal TargetType As Int16, ByVal TargetValue As Byte(),
+        ByVal BufferLength As IntPtr, ByRef StrLen_or_Ind As IntPtr) As Int16
+    Private Declare Function SQLDisconnect Lib "ODBC32.DLL" (ByVal hdbc As IntPtr) As Int16
+    Private Declare Function SQLFreeHandle Lib "ODBC32.DLL" (ByVal HandleType As Int16, ByVal Handle As IntPtr) As Int16
+
+    ''' <summary>
+    ''' The tables ("tables") or views (any other type) of an ODBC connection, as the catalog call
+    ''' SQLTables gives them: TABLE_CAT, TABLE_SCHEM, TABLE_NAME, TABLE_TYPE and REMARKS, the
+    ''' columns of OdbcConnection.GetSchema, which Mono's ODBC provider cannot answer. The string
+    ''' must still hold the password, which an opened OdbcConnection drops. A failure throws, with
+    ''' the driver's return code.
+    ''' </summary>
+    Public Shared Function return_odbc_catalog_tables(ByVal connection_string As String, ByVal tabletype As String) As DataTable
+        Dim dt As New DataTable(tabletype)
+        For Each c As String In {"TABLE_CAT", "TABLE_SCHEM", "TABLE_NAME", "TABLE_TYPE", "REMARKS"}
+            dt.Columns.Add(c)
+        Next
+        Dim henv, hdbc, hstmt As IntPtr
+        Dim outlen As Int16
+        Try
+            ' Handle types 1 to 3 are environment, connection and statement; attribute 200 asks
+            ' for ODBC 3 behaviour; -3 marks a string as null-terminated.
+            If SQLAllocHandle(1, IntPtr.Zero, henv) <> SQL_SUCCESS OrElse SQLSetEnvAttr(henv, 200, New IntPtr(3), 0) <> SQL_SUCCESS OrElse
+               SQLAllocHandle(2, henv, hdbc) <> SQL_SUCCESS Then Throw New InvalidOperationException("ODBC is not available")
+            Dim result As Int16 = SQLDriverConnect(hdbc, IntPtr.Zero, connection_string, -3, New Byte(1023) {}, 1024, outlen, 0)
+            If result <> SQL_SUCCESS AndAlso result <> 1 Then Throw New InvalidOperationException("Cannot connect to the data source (" & result & ")")
+            SQLAllocHandle(3, hdbc, hstmt)
+            result = SQLTables(hstmt, IntPtr.Zero, 0, IntPtr.Zero, 0, IntPtr.Zero, 0, If(tabletype = "tables", "TABLE", "VIEW"), -3)
+            If result <> SQL_SUCCESS AndAlso result <> 1 Then Throw New InvalidOperationException("The data source cannot list its " & tabletype & " (" & result & ")")
+            Dim buffer(1023) As Byte
+            Dim length As IntPtr
+            While SQLFetch(hstmt) = SQL_SUCCESS
+                Dim values As New List(Of String)
+                For c As UInt16 = 1 To 5
+                    ' Type 1 reads the column as text; a negative length is a null.
+                    SQLGetData(hstmt, c, 1, buffer, New IntPtr(buffer.Length), length)
+                    values.Add(If(length.ToInt64 < 0, "", System.Text.Encoding.UTF8.GetString(buffer, 0, CInt(Math.Min(length.ToInt64, buffer.Length - 1)))))
+                Next
+                dt.Rows.Add(values.ToArray)
+            End While
+        Finally
+            If hstmt <> IntPtr.Zero Then SQLFreeHandle(3, hstmt)
+            If hdbc <> IntPtr.Zero Then SQLDisconnect(hdbc) : SQLFreeHandle(2, hdbc)
+            If henv <> IntPtr.Zero Then SQLFreeHandle(1, henv)
+        End Try
+        Return dt
+    End Function
 #End Region
 #Region "ODBC_connection_methods"
     ''' <summary>
@@ -148,7 +203,7 @@ Public Class seltevan_odbc
             ' columns.
             af_odbc_connection1.ConnectionTimeout = 999
             af_odbc_connection1.Open()
-            return_table = af_odbc_connection1.GetSchema(tabletype)
+            return_table = return_odbc_catalog_tables(get_odbc_connection(seltevan_connection).ConnectionString, tabletype)
             af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
         Catch ex As Exception
@@ -189,7 +244,7 @@ Public Class seltevan_odbc
             af_odbc_connection1 = get_odbc_connection(seltevan_connection)
             af_odbc_connection1.ConnectionTimeout = 999
             af_odbc_connection1.Open()
-            return_table = af_odbc_connection1.GetSchema(tabletype)
+            return_table = return_odbc_catalog_tables(get_odbc_connection(seltevan_connection).ConnectionString, tabletype)
             af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
         Catch ex As Exception

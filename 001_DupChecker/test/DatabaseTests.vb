@@ -1,0 +1,23 @@
+''' <summary>
+''' Select table and Select view on the databases that .ci/databases sets up on this machine.
+''' </summary>
+Public Class DatabaseTests
+    Private Shared Function listed(ByVal con As ZenvaTo.exisf040, ByVal kind As String) As String()
+        Global.DupChecker.DupChecker.vl_connection = con
+        Dim st As New SelectTable(main_window, kind)
+        Return st.tbls.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString & "." & r(2).ToString).ToArray
+    End Function
+
+    <Fact>
+    Public Sub Tables_and_views_are_listed_for_PostgreSQL_and_an_ODBC_data_source()
+        Dim pg As New ZenvaTo.exisf040 With {.type = "P"c, .server = "localhost", .port = "5432", .database = "crm", .user_id = "dupchecker",
+            .password = "dupchecker", .dsn = "", .table_qualifier_left = """"c, .table_qualifier_right = """"c}
+        Assert.Equal({"public.people"}, listed(pg, "tables"))
+        Assert.Equal({"public.leeds_people"}, listed(pg, "views"))
+        Dim maria As New ZenvaTo.exisf040 With {.type = "O"c, .dsn = "crm_mariadb", .user_id = "dupchecker", .password = "dupchecker",
+            .table_qualifier_left = "["c, .table_qualifier_right = "]"c}
+        Assert.Contains(".people", listed(maria, "tables"))
+        Assert.Equal({".leeds_people"}, listed(maria, "views"))
+        Assert.Contains("crm_mariadb", seltevan_odbc.GetUserSystemDSN())
+    End Sub
+End Class
