@@ -451,6 +451,8 @@ Public Class Registration
     End Sub
 
     Private Sub Registration_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' The field checks stop an upload, not the window: Mono validates every field on closing.
+        e.Cancel = False
     End Sub
 
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs)
