@@ -494,6 +494,7 @@ Partial Public Class DupChecker
                         Me.BackgroundWorker1.ReportProgress(ctr, "Pre pass: " + ctr.ToString + " of " & source_element_count.ToString)
                         If Me.BackgroundWorker1.CancellationPending Then
                             Me.BackgroundWorker1.ReportProgress(0, "Operation cancelled")
+                            e.Cancel = True
                             Exit Sub
                         End If
                     End If
@@ -551,6 +552,7 @@ Partial Public Class DupChecker
                     BackgroundWorker1.ReportProgress(ctr, "Records processed: " + ctr.ToString + " of " & source_element_count.ToString + " started: " & started.ToString & " elapsed: " & elapsed_min.ToString + " min " & elapsed.ToString + " sec. Estimated completion in " & est_min.ToString + " min " & load_time_est.ToString + " sec")
                     If Me.BackgroundWorker1.CancellationPending Then
                         Me.BackgroundWorker1.ReportProgress(0, "Operation cancelled")
+                        e.Cancel = True
                         Exit Sub
                     End If
                 End If

@@ -191,9 +191,10 @@ Partial Public Class DupChecker
 
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' CancelAsync only sets CancellationPending, so a cancelled run still reaches this
-        ' handler. Results are shown only when no cancel was requested, and the cancel button is
+        ' handler. Results are shown only when no cancel was requested (Mono clears the pending
+        ' flag before this handler, so the run's own cancel is read too), and the cancel button is
         ' hidden in both cases.
-        If Not BackgroundWorker1.CancellationPending Then
+        If Not BackgroundWorker1.CancellationPending And Not e.Cancelled Then
             'create datagrid and fill results here
             show_manual_result()
         End If
