@@ -45,6 +45,31 @@ Public Class FindDuplicatesTests
     End Sub
 
     <Fact>
+    Public Sub Excel_output_holds_the_options_the_groups_and_green_matching_columns()
+        use_flat_file(people_file(people))
+        Dim con = Global.DupChecker.DupChecker.vl_connection
+        con.output_to = "E"c
+        con.trackball_field = 10
+        con.output_file_name = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xls")
+        Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 1, .col_name = "Name", .search_value = "", .ignore_case = True,
+            .remove_honorific_prefixes = True, .remove_synonyms = True, .use_phonetic = True})
+        Global.DupChecker.DupChecker.vl_displayed_columns.Add(New columns With {.col_number = 1, .col_name = "Name"})
+        Global.DupChecker.DupChecker.vl_displayed_columns.Add(New columns With {.col_number = 2, .col_name = "City"})
+        Dim run As New FindDuplicates(main_window)
+        run.run_batch(True, "ALL")
+        Using book As New ClosedXML.Excel.XLWorkbook(New FileStream(con.output_file_name, FileMode.Open, FileAccess.Read))
+            Dim sheet = book.Worksheet(1)
+            Assert.Equal("Method 2", sheet.Cell(1, 1).GetString())
+            Dim header = sheet.RowsUsed().First(Function(r) r.Cell(1).GetString() = "Group#")
+            Dim rows = sheet.RowsUsed().Where(Function(r) r.RowNumber > header.RowNumber).ToList
+            Assert.Equal({"Catherine Hargreaves", "Jon Smyth", "Kathryn Hargreaves", "Mr John Smith"}, rows.Select(Function(r) r.Cell(3).GetString()).OrderBy(Function(n) n).ToArray)
+            Assert.Equal(2, rows.Select(Function(r) r.Cell(1).GetString()).Distinct.Count)
+            Dim green As ClosedXML.Excel.XLColor = ClosedXML.Excel.XLColor.FromArgb(0, 255, 0)
+            Assert.True(rows.All(Function(r) r.Cell(3).Style.Fill.BackgroundColor.Equals(green) AndAlso Not r.Cell(4).Style.Fill.BackgroundColor.Equals(green)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Rows_are_ordered_by_one_column_ignoring_case_and_keeping_equal_rows_in_order()
         Dim rows As String(,) = {{"Name"}, {"smith"}, {"Adams"}, {"Smith"}, {"baker"}}
         Dim indices As Integer() = {1, 2, 3, 4}
