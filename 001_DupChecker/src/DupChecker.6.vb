@@ -478,12 +478,13 @@ Partial Public Class DupChecker
                     ' Process trigram
                     If vl_connection.trigram Then
                         pass1s = ""
-                        For Each c As columns In tgcols.Where(Function(t) Not t.match_only)
+                        For Each c As columns In tgcols.Where(Function(t) Not t.filter_only And Not t.match_only)
                             pass1s &= r.ItemArray(c.col_number).ToString
                         Next
                         If vl_connection.trigram Then
-                            ' Quotes are stripped, then the concatenated non-match_only columns
-                            ' are split into trigrams of length 3.
+                            ' Quotes are stripped, then the concatenated columns that are neither
+                            ' filter_only nor match_only (as on the search side below) are split
+                            ' into trigrams of length 3.
                             r(trigGUID) = fuzzysearch.trigram(Replace(pass1s, "'", ""), 3)
                         End If
                     End If
@@ -495,6 +496,8 @@ Partial Public Class DupChecker
                         If Me.BackgroundWorker1.CancellationPending Then
                             Me.BackgroundWorker1.ReportProgress(0, "Operation cancelled")
                             e.Cancel = True
+                            ' Half-built rows must not be reused: the next run reloads.
+                            src.Clear()
                             Exit Sub
                         End If
                     End If
@@ -525,7 +528,7 @@ Partial Public Class DupChecker
             Next
 
             If vl_connection.trigram Then
-                pattern = fuzzysearch.trigram(pass1cstring, 3)
+                pattern = fuzzysearch.trigram(Replace(pass1cstring, "'", ""), 3)
             End If
 
             Dim res As New List(Of reporting_rec)

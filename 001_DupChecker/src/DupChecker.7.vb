@@ -47,9 +47,9 @@ Partial Public Class DupChecker
             num_of_records += rc.Count
         Next
 
-        ' A registration id of 0 is treated as unregistered. In that case the notice and link are
-        ' added and the row cap applies.
-        If PGregistrationid = 0 Then
+        ' A registration id below 1 (trial, or -1 unverified) is treated as unregistered. In that
+        ' case the notice and link are added and the row cap applies.
+        If PGregistrationid < 1 Then
             l1.BackColor = Color.Salmon
 
             Dim l2 As New Label
@@ -114,7 +114,7 @@ Partial Public Class DupChecker
         For Each reccontainer As List(Of reporting_rec) In global_res
             For Each v_reccontainer As reporting_rec In reccontainer
                 local_counter += 1
-                If PGregistrationid = 0 _
+                If PGregistrationid < 1 _
                     And local_counter > number_of_unregistered_results Then _
                     Exit For
                 row = newtable.NewRow
@@ -483,8 +483,12 @@ Partial Public Class DupChecker
         link1 = CType(sender, LinkLabel)
 
         ' Process.Start opens the link text with the system's default handler, which is the
-        ' browser for a web address.
-        Process.Start(link1.Text)
+        ' browser for a web address. Where none opens it, the failure is reported.
+        Try
+            Process.Start(link1.Text)
+        Catch ex As Exception
+            MessageBox.Show("Error opening " + link1.Text + ": " + ex.Message)
+        End Try
     End Sub
 
 #Region "help files"
@@ -606,11 +610,8 @@ Partial Public Class DupChecker
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
-        Dim link1 As LinkLabel
-
-        link1 = CType(sender, LinkLabel)
-
-        Process.Start(link1.Text)
+        ' Opens the link as the other web links do, reporting a failure.
+        gotoeldedor(sender, e)
     End Sub
 
     Private Sub GNBplusten_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GNBplusten.Click

@@ -262,6 +262,8 @@ Partial Public Class DupChecker
         If vl_connection.output_to.Equals(ChrW(0)) Then
             vl_connection.output_to = "E"c
         End If
+        ' An unsaved output delimiter takes Tab, the one the output windows show.
+        If vl_connection.output_delimiter.Equals(ChrW(0)) Then vl_connection.output_delimiter = ControlChars.Tab
         ' initialize_settings is public, and every call attaches another handler to the same link.
         AddHandler LLeldedor.LinkClicked, AddressOf gotoeldedor
         reset_columns_description()

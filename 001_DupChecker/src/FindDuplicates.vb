@@ -26,8 +26,9 @@ Public Class FindDuplicates
 
     Public Sub New(ByVal dc As DupChecker)
         main_form = dc
-        ' initial_load keeps the TextChanged and output-type handlers from clearing the saved file
-        ' name or selecting RBother while the controls are filled in.
+        ' initial_load keeps the TextChanged, delimiter and output-type handlers from storing over
+        ' the saved settings, clearing the saved file name or selecting RBother while the controls
+        ' are filled in.
         initial_load = True
         InitializeComponent()
         LBfileselected.Text = ""
@@ -70,19 +71,19 @@ Public Class FindDuplicates
     End Sub
     Private Sub RBtab_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBtab.CheckedChanged
         ' CheckedChanged fires both when a button gains selection and when it loses it.
-        DupChecker.vl_connection.output_delimiter = ControlChars.Tab
+        If Not initial_load Then DupChecker.vl_connection.output_delimiter = ControlChars.Tab
     End Sub
     Private Sub RBcomma_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBcomma.CheckedChanged
-        DupChecker.vl_connection.output_delimiter = ","c
+        If Not initial_load Then DupChecker.vl_connection.output_delimiter = ","c
     End Sub
     Private Sub RBother_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBother.CheckedChanged
-        DupChecker.vl_connection.output_delimiter = TBother.Text.Trim
+        If Not initial_load Then DupChecker.vl_connection.output_delimiter = TBother.Text.Trim
     End Sub
     Private Sub RBsemicolon_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBsemicolon.CheckedChanged
-        DupChecker.vl_connection.output_delimiter = ";"c
+        If Not initial_load Then DupChecker.vl_connection.output_delimiter = ";"c
     End Sub
     Private Sub RBspace_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBspace.CheckedChanged
-        DupChecker.vl_connection.output_delimiter = " "c
+        If Not initial_load Then DupChecker.vl_connection.output_delimiter = " "c
     End Sub
     Private Sub TBother_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBother.TextChanged
         If Not initial_load Then
@@ -127,6 +128,7 @@ Public Class FindDuplicates
         Dim txb As MaskedTextBox = sender
         ' The mask allows at most two digits. Any text that is not numeric falls back to 2
         ' threads.
+        If initial_load Then Exit Sub
         If IsNumeric(txb.Text) Then
             DupChecker.vl_connection.number_of_threads = txb.Text
         Else

@@ -16,8 +16,8 @@ Public Class FindDuplicatesBatch
 
 
     ''' <summary>
-    ''' Loads the saved batch settings into the controls, then fills unset batch values with
-    ''' defaults or with the interactive run's values.
+    ''' Fills unset batch values with the interactive run's values or with defaults, then loads
+    ''' the batch settings into the controls.
     ''' </summary>
     Public Sub New(ByVal dc As DupChecker)
         '
@@ -26,6 +26,11 @@ Public Class FindDuplicatesBatch
         InitializeComponent()
 
         LBfileselected.Text = ""
+
+        If DupChecker.vl_connection.batch_output_to = Nothing Then DupChecker.vl_connection.batch_output_to = DupChecker.vl_connection.output_to
+        If DupChecker.vl_connection.batch_number_of_threads = Nothing Then DupChecker.vl_connection.batch_number_of_threads = DupChecker.vl_connection.number_of_threads
+        If DupChecker.vl_connection.batch_output_delimiter = Nothing Then DupChecker.vl_connection.batch_output_delimiter = DupChecker.vl_connection.output_delimiter
+        If DupChecker.vl_connection.batch_output_text_qualifier = Nothing Then DupChecker.vl_connection.batch_output_text_qualifier = DupChecker.vl_connection.output_text_qualifier
 
 
         If DupChecker.vl_connection.override_file_in_batch_mode Then
@@ -77,11 +82,6 @@ Public Class FindDuplicatesBatch
         If DupChecker.vl_connection.batch_number_of_threads < 1 Then DupChecker.vl_connection.batch_number_of_threads = 2
 
         TBthreads.Text = DupChecker.vl_connection.batch_number_of_threads.ToString
-
-        If DupChecker.vl_connection.batch_output_to = Nothing Then DupChecker.vl_connection.batch_output_to = DupChecker.vl_connection.output_to
-        If DupChecker.vl_connection.batch_number_of_threads = Nothing Then DupChecker.vl_connection.batch_number_of_threads = DupChecker.vl_connection.number_of_threads
-        If DupChecker.vl_connection.batch_output_delimiter = Nothing Then DupChecker.vl_connection.batch_output_delimiter = DupChecker.vl_connection.output_delimiter
-        If DupChecker.vl_connection.batch_output_text_qualifier = Nothing Then DupChecker.vl_connection.batch_output_text_qualifier = DupChecker.vl_connection.output_text_qualifier
 
         dup_checker = dc
 
@@ -162,6 +162,7 @@ Public Class FindDuplicatesBatch
     ''' </summary>
     Private Sub TBthreads_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBthreads.TextChanged
         Dim sra As MaskedTextBox = CType(sender, MaskedTextBox)
+        If initial_load Then Exit Sub
         If IsNumeric(sra.Text) Then
 
             DupChecker.vl_connection.batch_number_of_threads = CInt(sra.Text)

@@ -11,6 +11,9 @@ Public Class BatchTests
         Global.DupChecker.DupChecker.vl_displayed_columns.Add(New columns With {.col_number = 2, .col_name = "City"})
         Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)).FullName
         Dim batch As New FindDuplicatesBatch(main_window)
+        ' A first batch takes the interactive output choices and shows them.
+        Assert.True(control_of(Of RadioButton)(batch, "RBflatfile").Checked AndAlso control_of(Of RadioButton)(batch, "RBcomma").Checked)
+        Assert.Equal("1", control_of(Of MaskedTextBox)(batch, "TBthreads").Text.Trim)
         control_of(Of RadioButton)(batch, "RBsemicolon").Checked = True
         control_of(Of TextBox)(batch, "TBmaxrecs").Text = "500"
         Dim messages As New List(Of String)
@@ -25,6 +28,8 @@ Public Class BatchTests
         Assert.Equal(3, ini.Length)
         Dim con = CType(New Xml.Serialization.XmlSerializer(GetType(ZenvaTo.exisf040)).Deserialize(New StringReader(ini(0))), ZenvaTo.exisf040)
         Assert.Equal(";"c, con.batch_output_delimiter)
+        Assert.Equal("F"c, con.batch_output_to)
+        Assert.Equal(1, con.batch_number_of_threads)
         Dim lists As New Xml.Serialization.XmlSerializer(GetType(List(Of columns)))
         Assert.Equal("Name", CType(lists.Deserialize(New StringReader(ini(1))), List(Of columns)).Single.col_name)
         Assert.Equal("City", CType(lists.Deserialize(New StringReader(ini(2))), List(Of columns)).Single.col_name)

@@ -4,8 +4,10 @@
 Public Class DatabaseTests
     Private Shared Function listed(ByVal con As ZenvaTo.exisf040, ByVal kind As String) As String()
         Global.DupChecker.DupChecker.vl_connection = con
-        Dim st As New SelectTable(main_window, kind)
-        Return st.tbls.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString & "." & r(2).ToString).ToArray
+        ' Disposed here: left to the finalizer at exit, its tool strip box fails once the display is gone.
+        Using st As New SelectTable(main_window, kind)
+            Return st.tbls.Rows.Cast(Of DataRow).Select(Function(r) r(1).ToString & "." & r(2).ToString).ToArray
+        End Using
     End Function
 
     <Fact>

@@ -1,3 +1,5 @@
+Imports System.Windows.Forms
+
 ''' <summary>
 ''' Find duplicates: FindDuplicates' own run, as the batch runner starts it, to a flat file, and
 ''' the rules under it.
@@ -21,7 +23,6 @@ Public Class FindDuplicatesTests
         If city_filter <> "" Then Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 2, .col_name = "City", .filter_only = True, .filter_value = city_filter})
         Global.DupChecker.DupChecker.vl_displayed_columns.Add(New columns With {.col_number = 1, .col_name = "Name"})
         Dim run As New FindDuplicates(main_window)
-        con.output_delimiter = ","c
         run.run_batch(False, max_records)
         ' Lines are "group,approximation,name"; groups are separated by blank lines.
         Dim lines = File.ReadAllLines(con.output_file_name).Skip(1).Where(Function(l) l.Contains(",")).Select(Function(l) l.Split(","c))
@@ -67,6 +68,26 @@ Public Class FindDuplicatesTests
             Dim green As ClosedXML.Excel.XLColor = ClosedXML.Excel.XLColor.FromArgb(0, 255, 0)
             Assert.True(rows.All(Function(r) r.Cell(3).Style.Fill.BackgroundColor.Equals(green) AndAlso Not r.Cell(4).Style.Fill.BackgroundColor.Equals(green)))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub The_window_shows_the_saved_output_choices_and_saves_them_back()
+        use_flat_file(people_file("John Smith,Leeds"))
+        Global.DupChecker.DupChecker.vl_connection.output_delimiter = " "c
+        Global.DupChecker.DupChecker.vl_connection.number_of_threads = 1
+        Dim window As New FindDuplicates(main_window)
+        Assert.True(control_of(Of RadioButton)(window, "RBspace").Checked)
+        Assert.Equal("1", control_of(Of MaskedTextBox)(window, "TBthreads").Text.Trim)
+        call_private(window, "Button1_Click", window, EventArgs.Empty)
+        answering(Function() New Global.DupChecker.DupChecker())
+        Assert.Equal(" "c, Global.DupChecker.DupChecker.vl_connection.output_delimiter)
+        Assert.Equal(1, Global.DupChecker.DupChecker.vl_connection.number_of_threads)
+        ' A delimiter never saved starts as Tab, the one the window shows.
+        Global.DupChecker.DupChecker.vl_connection.output_delimiter = ChrW(0)
+        main_window.save_settings()
+        answering(Function() New Global.DupChecker.DupChecker())
+        Assert.True(control_of(Of RadioButton)(New FindDuplicates(main_window), "RBtab").Checked)
+        Assert.Equal(ControlChars.Tab, Global.DupChecker.DupChecker.vl_connection.output_delimiter)
     End Sub
 
     <Fact>

@@ -1,6 +1,11 @@
+Imports System.ComponentModel
+Imports System.Threading
+Imports System.Windows.Forms
+
 ''' <summary>
-''' The manual search's path: each value normalised by fuzzysearch.fix_value with the word lists
-''' from data\ loaded as the search loads them, then scored by check_row on trigrams.
+''' The manual search as the main window runs it, and its path: each value normalised by
+''' fuzzysearch.fix_value with the word lists from data\ loaded as the search loads them, then
+''' scored by check_row on trigrams.
 ''' </summary>
 Public Class SearchTests
     Private ReadOnly fs As New fuzzysearch
@@ -89,5 +94,75 @@ Public Class SearchTests
         fs.check_row(hits, dt.Rows(0), 0, 40, New List(Of columns) From {col}, 0, sorted_end)
         fs.check_row(hits, dt.Rows(1), 0, 40, New List(Of columns) From {col}, 1, sorted_end)
         Assert.Equal({1}, hits.Select(Function(h) h.record).ToArray)
+    End Sub
+    ''' <summary>Points the manual search at the file, searching Name (column 1), with the further columns.</summary>
+    Private Shared Sub search_for(ByVal file_name As String, ByVal name As String, ByVal ParamArray more As columns())
+        use_flat_file(file_name)
+        Global.DupChecker.DupChecker.vl_connection.trackball_field = 10
+        Global.DupChecker.DupChecker.vl_connection.reporting_interval = 1
+        Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 1, .col_name = "Name", .search_value = name})
+        Global.DupChecker.DupChecker.vl_columns.AddRange(more)
+        main_window.reset_columns_description()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks Manual search, waits for the run and returns the result window it opened (Nothing
+    ''' when none opened). cancel asks the run to stop as soon as it has started.
+    ''' </summary>
+    Private Shared Function manual_search(Optional ByVal cancel As Boolean = False) As Form
+        Dim main As Global.DupChecker.DupChecker = main_window
+        ' The run reports back to this thread, as to the program's window thread.
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim worker = CType(main.GetType.GetProperty("BackgroundWorker1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), BackgroundWorker)
+        Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
+        Dim messages As New List(Of String)
+        answering(Function()
+                      call_private(main, "GBmanualsearch_Click", main, EventArgs.Empty)
+                      If cancel Then worker.CancelAsync()
+                      Do While worker.IsBusy
+                          Application.DoEvents()
+                          Thread.Sleep(10)
+                      Loop
+                      Return True
+                  End Function, messages)
+        Assert.Empty(messages)
+        Return Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not before.Contains(f))
+    End Function
+
+    Private Shared Function names_and_scores(ByVal result As Form) As String()
+        Dim rows = CType(CType(control_of(Of DataGridView)(result, "DGodbc").DataSource, BindingSource).DataSource, DataTable).Rows
+        Dim shown = rows.Cast(Of DataRow).Select(Function(r) CStr(r("Name")) & "=" & CStr(r(0))).ToArray
+        result.Close()
+        Return shown
+    End Function
+
+    <Fact>
+    Public Sub Manual_search_scores_only_the_searched_columns_and_ignores_apostrophes()
+        Dim f As String = people_file("Jim Wilson,LS1 4AB", "Sarah O'Connor,YO1 7HH", "Sarah OConnor,YO1 7HH", "James Wilson,HU1 3DE")
+        ' The filter-only City column narrows the rows but takes no part in the score.
+        search_for(f, "Jim Wilson", New columns With {.col_number = 2, .col_name = "City", .filter_only = True, .filter_value = "LS*"})
+        Assert.Equal({"Jim Wilson=0"}, names_and_scores(manual_search()))
+        search_for(f, "Sarah O'Connor")
+        Assert.Equal({"Sarah O'Connor=0", "Sarah OConnor=0"}, names_and_scores(manual_search()))
+    End Sub
+
+    <Fact>
+    Public Sub A_search_cancelled_while_loading_leaves_the_next_search_working()
+        search_for(people_file(Enumerable.Range(1, 3000).Select(Function(i) "Person " & i & ",Leeds").ToArray), "Person 2999")
+        Assert.Null(manual_search(cancel:=True))
+        Assert.Contains("Person 2999=0", names_and_scores(manual_search()))
+    End Sub
+
+    <Fact>
+    Public Sub An_unverified_registration_gets_the_trial_cap_and_notice()
+        search_for(people_file(Enumerable.Repeat("Jim Wilson,Leeds", 8).ToArray), "Jim Wilson")
+        Global.DupChecker.DupChecker.PGregistrationid = -1
+        Try
+            Dim result As Form = manual_search()
+            Assert.Contains(result.Controls.OfType(Of Label), Function(l) l.Text.StartsWith("This is an unregistered product, it will only show first 5 of avaiable 8"))
+            Assert.Equal(5, names_and_scores(result).Length)
+        Finally
+            Global.DupChecker.DupChecker.PGregistrationid = 0
+        End Try
     End Sub
 End Class

@@ -46,8 +46,8 @@ Module BatchRunner
         Global.DupChecker.DupChecker.vl_connection = connection
         Global.DupChecker.DupChecker.vl_columns = cols
         Global.DupChecker.DupChecker.vl_displayed_columns = displayed
-        ' The run's window sets the interactive output choices as it opens, so the batch ones are
-        ' put in place after it.
+        ' The run's window fills an unset text qualifier as it opens, so the batch choices are put
+        ' in place after it.
         Dim run As New FindDuplicates(main_form)
         With connection
             .output_to = .batch_output_to
