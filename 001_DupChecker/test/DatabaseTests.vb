@@ -22,4 +22,21 @@ Public Class DatabaseTests
         Assert.Equal({".leeds_people"}, listed(maria, "views"))
         Assert.Contains("crm_mariadb", seltevan_odbc.GetUserSystemDSN())
     End Sub
+
+    <Fact>
+    Public Sub SQL_Server_lists_databases_tables_and_views_and_loads_them()
+        ' Through the SQL Server stand-in (stubs/SqlServer), which hands on to MariaDB's crm.
+        Dim ss As New ZenvaTo.exisf040 With {.type = "S"c, .server = "localhost", .database = "crm", .user_id = "dupchecker",
+            .password = "dupchecker", .sql_text = "", .table_qualifier_left = "["c, .table_qualifier_right = "]"c}
+        Assert.Equal({"crm"}, seltevan_odbc.return_sql_server_database_names(ss).Rows.Cast(Of DataRow).Select(Function(r) r("name").ToString).ToArray)
+        Assert.Contains("crm.people", listed(ss, "tables"))
+        Assert.Equal({"crm.leeds_people"}, listed(ss, "views"))
+        ss.ODBC_type_selection = "T"c
+        ss.table_name = "crm.[people]"
+        Assert.Equal(5, ZenvaTo.data_table_to_seltevan.get_data(ss, 0).Rows.Count)
+        ' A view, and a limit that cancels the reader after its rows.
+        ss.ODBC_type_selection = "V"c
+        ss.table_name = "crm.[leeds_people]"
+        Assert.Equal("Mr John Smith", ZenvaTo.data_table_to_seltevan.get_data(ss, 1).Rows.Cast(Of DataRow).Single()("name"))
+    End Sub
 End Class

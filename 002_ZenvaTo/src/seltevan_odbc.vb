@@ -209,7 +209,7 @@ Public Class seltevan_odbc
       trans = ss_connection.BeginTransaction
       'excecute sql now
 
-      If seltevan_connection.ODBC_type_selection = "T" And (Not String.IsNullOrEmpty(seltevan_connection.table_name) Or Not String.IsNullOrEmpty(seltevan_connection.sql_text)) Then
+      If seltevan_connection.ODBC_type_selection <> "T" Or (Not String.IsNullOrEmpty(seltevan_connection.table_name) Or Not String.IsNullOrEmpty(seltevan_connection.sql_text)) Then
         Dim counter As Integer
         Dim tmp_column_name As String
         Dim s_mycommand As New SqlClient.SqlCommand

@@ -28,6 +28,9 @@ Public Class DatabaseTests
         Dim con As exisf040 = postgres()
         con.database = "nosuchdb"
         Assert.Contains("nosuchdb", CStr(data_table_to_seltevan.get_data(con, 0).Rows(0)(0)))
+        Dim ss As New exisf040 With {.type = "S"c, .server = "localhost", .database = "crm", .user_id = "dupchecker", .password = "wrong",
+            .sql_text = "", .ODBC_type_selection = "T"c, .table_name = "[people]"}
+        Assert.Contains("Access denied for user 'dupchecker'", CStr(data_table_to_seltevan.get_data(ss, 0).Rows(0)(0)))
     End Sub
 
     <Fact>
