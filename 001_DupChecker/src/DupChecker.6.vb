@@ -145,6 +145,8 @@ Partial Public Class DupChecker
             Me.TLPselect.Controls.Clear()
             Me.TLPselect.ColumnCount = 2
             Me.TLPselect.RowCount = vl_columns.Count
+            ' Removed first, so repeated calls leave one handler.
+            RemoveHandler Me.TLPselect.CellPaint, AddressOf Me.TableMain_CellPaint
             AddHandler Me.TLPselect.CellPaint, New System.Windows.Forms.TableLayoutCellPaintEventHandler(AddressOf Me.TableMain_CellPaint)
             Dim l1 As New Label
             l1.Text = "Column Name"
@@ -170,6 +172,8 @@ Partial Public Class DupChecker
             Dim desc As String = ""
             Me.Height = defaultHeight
             For Each c As columns In vl_columns
+                ' A filter_only column with no filter value adds nothing to the description.
+                desc = ""
                 If Not String.IsNullOrEmpty(c.filter_value) Then
                     desc = String.Format("{0} MATCHES '{1}'", c.col_name, c.filter_value)
                 Else
@@ -181,7 +185,7 @@ Partial Public Class DupChecker
                         End If
                     End If
                 End If
-                If Not String.IsNullOrEmpty(Me.LBselectedcolumns.Text) Then
+                If Not String.IsNullOrEmpty(Me.LBselectedcolumns.Text) And desc <> "" Then
                     Me.LBselectedcolumns.Text = Me.LBselectedcolumns.Text + " AND "
                 End If
                 Me.LBselectedcolumns.Text = Me.LBselectedcolumns.Text + desc
@@ -325,6 +329,8 @@ Partial Public Class DupChecker
 
     Private Sub GBmanualsearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GBmanualsearch.Click
 
+        ' A click while a search runs is ignored: that search keeps its results.
+        If Me.BackgroundWorker1.IsBusy Then Exit Sub
         save_settings()
         Dim empty_search As Boolean = True
 
@@ -569,7 +575,10 @@ Partial Public Class DupChecker
         Catch ex As Exception
             Me.BackgroundWorker1.ReportProgress(0, "Error")
             MessageBox.Show("Error: " + ex.Message)
-
+            ' Rows the failed run may have left half-built are not reused: the next run reloads.
+            src.Clear()
+            ' Handed on, so the completed handler sees the run failed and shows no results.
+            Throw
         End Try
 
     End Sub

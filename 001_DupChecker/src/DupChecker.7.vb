@@ -192,9 +192,9 @@ Partial Public Class DupChecker
     Private Sub BackgroundWorker1_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         ' CancelAsync only sets CancellationPending, so a cancelled run still reaches this
         ' handler. Results are shown only when no cancel was requested (Mono clears the pending
-        ' flag before this handler, so the run's own cancel is read too), and the cancel button is
-        ' hidden in both cases.
-        If Not BackgroundWorker1.CancellationPending And Not e.Cancelled Then
+        ' flag before this handler, so the run's own cancel is read too) and the run did not fail,
+        ' and the cancel button is hidden in every case.
+        If Not BackgroundWorker1.CancellationPending And Not e.Cancelled And e.Error Is Nothing Then
             'create datagrid and fill results here
             show_manual_result()
         End If
@@ -494,11 +494,11 @@ Partial Public Class DupChecker
 #Region "help files"
     Sub showhelp(ByVal helpprovider1 As HelpProvider, ByVal topic As String)
         Dim helptext As String
-        ' The path is built from the current directory, not the executable's folder. Each Replace
-        ' removes "\Debug", "\bin" or "\Release" wherever it occurs in the path, not only as a
-        ' trailing folder. Example: C:\app\bin\Debug becomes C:\app, and the help file is looked
-        ' up under C:\app\help.
-        helptext = IO.Path.GetFullPath(".")
+        ' The path is built from the executable's folder, whatever the current directory. Each
+        ' Replace removes "\Debug", "\bin" or "\Release" wherever it occurs in the path, not only
+        ' as a trailing folder. Example: C:\app\bin\Debug becomes C:\app, and the help file is
+        ' looked up under C:\app\help.
+        helptext = System.Windows.Forms.Application.StartupPath
         helptext = Replace(helptext, "\Debug", "")
         helptext = Replace(helptext, "\bin", "")
         helptext = Replace(helptext, "\Release", "")

@@ -368,6 +368,8 @@ Public Class FindDuplicates
                 For Each r As mythreads In thread_list
                     If Not r.myIasyncresult.IsCompleted Then started_threads = False
                     If r.myIasyncresult.IsCompleted And Not r.closedByMe Then
+                        ' EndInvoke hands on what the thread threw, failing the run.
+                        DirectCast(r.caller, process_first_pass_delegate).EndInvoke(srcarr, trigrams, r.myIasyncresult)
                         Try
                             r.myIasyncresult.AsyncWaitHandle.Close()
                             r.closedByMe = True
@@ -473,6 +475,7 @@ Public Class FindDuplicates
                 For Each r As mythreads In thread_list
                     If Not r.myIasyncresult.IsCompleted Then started_threads = False
                     If r.myIasyncresult.IsCompleted AndAlso Not r.closedByMe Then
+                        DirectCast(r.caller, process_second_pass_delegate).EndInvoke(trigram_rec, total_trigrams, r.myIasyncresult)
                         Try
                             r.myIasyncresult.AsyncWaitHandle.Close()
                             r.closedByMe = True
@@ -547,6 +550,7 @@ Public Class FindDuplicates
                 For Each r As mythreads In thread_list
                     If Not r.myIasyncresult.IsCompleted Then started_threads = False
                     If r.myIasyncresult.IsCompleted AndAlso Not r.closedByMe Then
+                        DirectCast(r.caller, process_chunk_handler).EndInvoke(r.myIasyncresult)
                         Try
                             r.myIasyncresult.AsyncWaitHandle.Close()
                             r.closedByMe = True
@@ -782,6 +786,9 @@ end_display:
             ' STATUS button red and is shown when that button is clicked.
             Me.BackgroundWorker1.ReportProgress(0, "Error")
             DupChecker.error_log.Add(ex.Message)
+            ' The threads still running stop, and the workbook being built is dropped.
+            cancel_threads = True
+            If excel IsNot Nothing Then excel.Quit()
         Finally
             Try
                 If DupChecker.vl_connection.output_to = "F" Then
@@ -792,7 +799,8 @@ end_display:
             Catch
             End Try
         End Try
-        reset_status_button()
+        ' Set on the window's thread, as UpdateProgress does.
+        If Me.InvokeRequired Then Me.Invoke(New MethodInvoker(AddressOf reset_status_button)) Else reset_status_button()
 
     End Sub
     ''' <summary>
@@ -878,7 +886,8 @@ end_display:
             ' rows and acts only where intrec equals trg.
             If intrec = trg Then
                 thistrigram = trigArray(intrec)
-                infh = thistrigram.GetUpperBound(0)
+                ' A row without a trigram list (trigram mode off) adds nothing to the index.
+                infh = If(thistrigram Is Nothing, -1, thistrigram.GetUpperBound(0))
                 For i As Integer = 0 To infh
                     ' Every pass-2 thread shares one DataTable. The Find and the Add or update
                     ' must run as one locked step, or two threads could both add the same trigram
@@ -911,7 +920,7 @@ end_display:
                 Next
 
                 trg += numberOFThreads
-                records_processed += 1
+                Threading.Interlocked.Increment(records_processed)
 
             End If
         Next
@@ -945,7 +954,7 @@ end_display:
                     i2 = fuzzysearch.trigram(Replace(thistrigram, "'", ""), 3)
                     trigArray(intrec) = i2.ToArray
                 End If
-                records_processed += 1
+                Threading.Interlocked.Increment(records_processed)
                 trg += numberOFThreads
 
             End If
@@ -1002,7 +1011,11 @@ end_display:
                     srchstring &= col.search_value
                 Next
 
-                If trigArray(i1) Is Nothing Then Continue For
+                ' A row without a trigram list is skipped, but the thread still moves to its next row.
+                If trigArray(i1) Is Nothing Then
+                    trg += total_threads
+                    Continue For
+                End If
                 If trigMethod Then
                     tstr2 = trigArray(i1).ToArray
                 End If
@@ -1029,7 +1042,7 @@ end_display:
                 End If
 
                 ''''''''''''''''''''''' RETURN RECORDS
-                records_processed += 1
+                Threading.Interlocked.Increment(records_processed)
                 If records_processed > srcArr.GetUpperBound(0) Then
                     records_processed = records_processed
                 End If
@@ -1063,10 +1076,10 @@ end_display:
         Dim rtrn As String = inresval
         If DupChecker.vl_connection.output_to = "F" Then
             If Not DBNull.Value.Equals(thisresval) AndAlso thisresval IsNot Nothing Then
-                ' With IndexOf > 0, a value is wrapped only when the delimiter appears after its
-                ' first character. For example, "Smith, J" with a comma becomes "Smith, J" inside
-                ' the qualifier.
-                If thisresval.IndexOf(DupChecker.vl_connection.output_delimiter) > 0 Then
+                ' A value is wrapped wherever the delimiter appears in it, first character
+                ' included. For example, "Smith, J" with a comma becomes "Smith, J" inside the
+                ' qualifier.
+                If thisresval.IndexOf(DupChecker.vl_connection.output_delimiter) >= 0 Then
                     thisresval = DupChecker.vl_connection.output_text_qualifier & thisresval & DupChecker.vl_connection.output_text_qualifier
                 End If
             End If

@@ -242,7 +242,7 @@ Public Class FindDuplicatesBatch
                 If cancel_threads Then
                     Exit For
                 End If
-                records_processed = records_processed + 1
+                Threading.Interlocked.Increment(records_processed)
                 If records_processed > src.Rows.Count Then
                     records_processed = records_processed
                 End If
@@ -331,7 +331,8 @@ Public Class FindDuplicatesBatch
 
                 If CBoverridefileinbatchmode.Checked Then
                     If Not String.IsNullOrEmpty(batch_output_filename) Then
-                        batch_filename = " -f " & batch_output_filename
+                        ' Quoted, so a path with spaces stays one argument.
+                        batch_filename = " -f """ & batch_output_filename & """"
                     End If
 
                 End If

@@ -106,12 +106,13 @@ Public Class SelectTable
                 Dim tb As String
                 For Each grow As DataGridViewRow In DataGridView1.Rows
 
-                    ' The name is built only to compare with the saved table_name. An empty schema
-                    ' gives just the qualified table name.
+                    ' The name is built as set_table_name_logic saves it, only to compare with the
+                    ' saved table_name: schema and qualified table name, or the latter alone when
+                    ' the schema is empty.
                     If String.IsNullOrEmpty(grow.Cells(1).Value.ToString()) = True Then
                         tb = DupChecker.vl_connection.table_qualifier_left & grow.Cells(2).Value.ToString() & DupChecker.vl_connection.table_qualifier_right
                     Else
-                        tb = grow.Cells(0).Value.ToString() & "." & grow.Cells(1).Value.ToString() & "." & _
+                        tb = grow.Cells(1).Value.ToString() & "." & _
                             DupChecker.vl_connection.table_qualifier_left & grow.Cells(2).Value.ToString() & DupChecker.vl_connection.table_qualifier_right
                     End If
 

@@ -27,8 +27,7 @@ Public Class flatfile
                 If l < ff Then
                     Continue Do
                 End If
-                ' A space or null qualifier means a plain Split here, while the loaders below send
-                ' a space qualifier to mySplit.
+                ' A space or null qualifier means a plain Split, here and in the loaders below.
                 If textqualifier <> Nothing AndAlso textqualifier <> "" AndAlso textqualifier <> " " Then
                     results = util.mySplit(line, delimiter, textqualifier, True)
                 Else
@@ -41,10 +40,12 @@ Public Class flatfile
                     ' Rows with more fields than the first counted row still pass; only fewer
                     ' fields fail the check.
                     If columns > results.Count Then
+                        strmrdr.Close()
                         Return False
                     End If
                 Else
                     If results.Count <> columns Then
+                        strmrdr.Close()
                         Return False
                     End If
                 End If
@@ -74,7 +75,7 @@ Public Class flatfile
                     Continue Do
                 End If
 
-                If String.IsNullOrEmpty(textqualifier) = False Then
+                If textqualifier <> Nothing AndAlso textqualifier <> " " Then
                     results = util.mySplit(line, delimiter, textqualifier, True)
                 Else
                     results = Split(line, delimiter)
@@ -151,6 +152,7 @@ Public Class flatfile
         Catch ex As Exception
             ' Errors come back as one row, with "ERROR" at (0, 0), the message at (0, 1) and the
             ' third cell empty.
+            strmrdr.Close()
             Dim errArray(0, 2) As String
             errArray(0, 0) = "ERROR"
             errArray(0, 1) = "ERROR: " & ex.Message
@@ -195,7 +197,7 @@ Public Class flatfile
                     Continue Do
                 End If
 
-                If String.IsNullOrEmpty(textqualifier) = False Then
+                If textqualifier <> Nothing AndAlso textqualifier <> " " Then
                     results = util.mySplit(line, delimiter, textqualifier, True)
                 Else
                     results = Split(line, delimiter)
@@ -245,6 +247,7 @@ Public Class flatfile
             strmrdr.Close()
         Catch ex As Exception
             ' Failures return a table named ERROR with one ERROR column holding the message.
+            strmrdr.Close()
             Dim t = New DataTable("ERROR")
             t.Columns.Add("ERROR")
             Dim mesage As New List(Of String)
@@ -308,7 +311,7 @@ Public Class flatfile
                     ' the last column left Nothing.
                     ReDim q(dt.Rows.Count, dt.Columns.Count)
                 Else
-                    ReDim q(numberofrows, dt.Columns.Count)
+                    ReDim q(Math.Min(numberofrows, dt.Rows.Count), dt.Columns.Count)
                 End If
 
                 Dim c As Integer = 0
@@ -322,7 +325,7 @@ Public Class flatfile
                         q(r1, c) = row(c).ToString
                     Next
                     r1 = r1 + 1
-                    If r1 = numberofrows Then
+                    If numberofrows <> 0 AndAlso r1 > numberofrows Then
                         Exit For
                     End If
                 Next
@@ -393,7 +396,7 @@ Public Class flatfile
                 For Each rows As DataRow In dt.Rows
                     temptable.ImportRow(rows)
                     row = row + 1
-                    If row > numberofrows Then
+                    If row >= numberofrows Then
                         Exit For
                     End If
                 Next

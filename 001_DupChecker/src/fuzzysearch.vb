@@ -265,8 +265,9 @@ Public Class fuzzysearch
                 ld = computeld(searchstr.ToString, destinationstr.ToString)
             End If
             ' computeld's table borders start at 1, so for non-empty inputs it returns one
-            ' more than the edit count; this takes the extra one off.
-            ld = ld - 1 ' bug....
+            ' more than the edit count; this takes the extra one off. With an empty side it
+            ' returns the other's length, which is already the edit count.
+            If searchstr.ToString.Trim.Length > 0 And destinationstr.ToString.Trim.Length > 0 Then ld = ld - 1
             'for laters computation
 
             difpercent = 0
@@ -393,7 +394,10 @@ do_trigram:
             Dim dr As DataRow = trigram_rec.Rows.Find(searchtrigvalue(index))
             If dr IsNot Nothing Then
                 Dim arr_rec As Integer() = DirectCast(dr(1), Integer())
-                For trig_rec = Array.BinarySearch(arr_rec, skiprows) To arr_rec.GetUpperBound(0)
+                ' A skiprows that is not in the list gives the complement of the first larger one.
+                Dim first_rec As Integer = Array.BinarySearch(arr_rec, skiprows)
+                If first_rec < 0 Then first_rec = Not first_rec
+                For trig_rec = first_rec To arr_rec.GetUpperBound(0)
                     ' Record numbers ascend, so nothing past last_record remains.
                     If arr_rec(trig_rec) > last_record Then Exit For
                     If break_no_match = True Then If handled_rec_arr.IndexOf(arr_rec(trig_rec)) > -1 Then Continue For

@@ -46,7 +46,8 @@ Public Class registry
     ''' test the result instead of catching.
     ''' </summary>
     Public Function write_registry_valye(software As String, inregkey As String, invalue As String, Optional withencryption As Boolean = False) As String
-        Dim newReg As Microsoft.Win32.RegistryKey
+        ' The first level is made under HKEY_CURRENT_USER itself, which Close leaves open.
+        Dim newReg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser
         Dim regKey As Microsoft.Win32.RegistryKey
         ' The path is rebuilt one level at a time: "A\B\C" is tried as "A", then "A\B", then
         ' "A\B\C", so each missing level can be created under its parent.
@@ -62,15 +63,16 @@ Public Class registry
                 If regKey Is Nothing Then
                     ' The missing segment is created under the key kept from the previous pass,
                     ' then reopened writable by its cumulative path.
-                    newReg.CreateSubKey(arr(i))
+                    newReg.CreateSubKey(arr(i)).Close()
                     newReg.Close()
                     newReg = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(keyCumulative, True)
                 Else
+                    newReg.Close()
                     newReg = regKey
                 End If
 
             Catch ex As Exception
-
+                Return ex.Message
             End Try
         Next
         Try

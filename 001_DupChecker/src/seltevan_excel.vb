@@ -39,9 +39,10 @@ Public Class seltevan_excel
 
     Public Shared Function return_excel_workbooks(ByVal excel_filename As String) As List(Of String)
         Dim workbooks As New List(Of String)
+        Dim xl As excel.ApplicationClass = Nothing
         Try
 
-            Dim xl As New excel.ApplicationClass
+            xl = New excel.ApplicationClass
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
@@ -62,6 +63,9 @@ Public Class seltevan_excel
             Return workbooks
 
         Catch ex As Exception
+            ' Excel quits on a failure too, closing the workbook it may hold.
+            If xl IsNot Nothing Then xl.Quit()
+            releaseObject(xl)
             ' On failure the list holds this marker, then the message, one entry per stack frame,
             ' and the inner message. Callers must check the first entry before treating entries as
             ' sheet names.
@@ -116,9 +120,10 @@ Public Class seltevan_excel
 
     Public Shared Function return_excel_columns(ByVal excel_filename As String, ByVal workbook As String) As String
         workbook = workbook.Trim
+        Dim xl As excel.ApplicationClass = Nothing
         Try
 
-            Dim xl As New excel.ApplicationClass
+            xl = New excel.ApplicationClass
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook = xl.Workbooks.Open(excel_filename)
 
@@ -137,6 +142,8 @@ Public Class seltevan_excel
 
             Return lastcolumn
         Catch ex As Exception
+            If xl IsNot Nothing Then xl.Quit()
+            releaseObject(xl)
             Return ""
         End Try
     End Function
@@ -198,10 +205,11 @@ Public Class seltevan_excel
         Else
             dataarea = True
         End If
+        Dim xl As excel.ApplicationClass = Nothing
         Try
 
 
-            Dim xl As New excel.ApplicationClass
+            xl = New excel.ApplicationClass
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
@@ -233,11 +241,11 @@ Public Class seltevan_excel
                         ' Read the values of cells into array
                         If TypeOf x_ar.Value(Missing.Value) Is System.Array Then
                             data_array = x_ar.Value(Missing.Value)
-                        ElseIf TypeOf x_ar.Value(Missing.Value) Is String Then
-                            ' A one-cell area returns a single value instead of an array. This
-                            ' zero-based literal mimics Excel's one-based shape, so data_array(1,
-                            ' 1) holds the value and the loops below read exactly one row and one
-                            ' column.
+                        Else
+                            ' A one-cell area returns a single value (text, number or date)
+                            ' instead of an array. This zero-based literal mimics Excel's one-based
+                            ' shape, so data_array(1, 1) holds the value and the loops below read
+                            ' exactly one row and one column.
                             data_array = {{" ", CType(x_ar.Value(Missing.Value), String)}, {" ", CType(x_ar.Value(Missing.Value), String)}}
                         End If
                         If Not columns_created Then
@@ -320,6 +328,8 @@ here:
             Return dt
 
         Catch ex As Exception
+            If xl IsNot Nothing Then xl.Quit()
+            releaseObject(xl)
             Dim dty As New DataTable
             dty.TableName = "ERROR"
             Dim columnx As DataColumn
@@ -379,10 +389,11 @@ here:
         Else
             dataarea = True
         End If
+        Dim xl As excel.ApplicationClass = Nothing
         Try
 
 
-            Dim xl As New excel.ApplicationClass
+            xl = New excel.ApplicationClass
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
@@ -399,8 +410,11 @@ here:
             If hdrhastitles Then hdr = 1
             x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=trueval, IgnoreReadOnlyRecommended:=falseval)
             Dim total_rows As Integer = CType(x_wb.Worksheets.Item(workbook), excel.Worksheet).UsedRange.Rows.Count
-            ' Sized to the full used row count up front. Only the column dimension can grow later.
-            ReDim dta(total_rows - 1, 0)
+            ' Sized up front to the rows a row limit lets through, plus row 0 for the column numbers
+            ' when the sheet has no titles. Only the column dimension can grow later.
+            Dim rows_read As Integer = total_rows
+            If CType(number_of_rows, Integer) <> 0 Then rows_read = Math.Min(total_rows, CType(number_of_rows, Integer) + hdr)
+            ReDim dta(rows_read - hdr, 0)
             Dim total_below As Integer = 50000
             If total_rows < total_below Then total_below = total_rows
             loc = 1
@@ -414,7 +428,7 @@ here:
                         ' Read the values of cells into array
                         If TypeOf x_ar.Value(Missing.Value) Is System.Array Then
                             data_array = x_ar.Value(Missing.Value)
-                        ElseIf TypeOf x_ar.Value(Missing.Value) Is String Then
+                        Else
                             data_array = {{" ", CType(x_ar.Value(Missing.Value), String)}, {" ", CType(x_ar.Value(Missing.Value), String)}}
                         End If
                         ' ReDim Preserve may only resize the last dimension. That is why dta was
@@ -422,13 +436,16 @@ here:
                         ' here.
                         ReDim Preserve dta(dta.GetUpperBound(0), data_array.GetUpperBound(1) - 1)
                         Dim ColCount As Integer = x_ar.Columns.Count
-                        For c = 1 To ColCount
-                            If hdrhastitles Then
-                                dta(0, c - 1) = data_array(1, c)
-                            Else
-                                dta(0, c - 1) = c.ToString
-                            End If
-                        Next
+                        ' Row 0 is named from the first block only; a later block starts with data.
+                        If Not columns_created Then
+                            For c = 1 To ColCount
+                                If hdrhastitles Then
+                                    dta(0, c - 1) = data_array(1, c)
+                                Else
+                                    dta(0, c - 1) = c.ToString
+                                End If
+                            Next
+                        End If
                         columns_created = True
                         releaseObject(x_ar)
                         For r = 1 To data_array.GetUpperBound(0)
@@ -469,6 +486,8 @@ here:
 
 
         Catch ex As Exception
+            If xl IsNot Nothing Then xl.Quit()
+            releaseObject(xl)
             ' On failure the caller gets a single row with the marker "Error" followed by the
             ' message, instead of sheet data.
             Dim header(0, 1) As String

@@ -53,6 +53,7 @@ Public Class seltevan_odbc
                     End If
                 End If
             Loop
+            SQLFreeHandle(1, henv)
             Console.WriteLine()
         End If
 
@@ -81,6 +82,7 @@ Public Class seltevan_odbc
                     If (Not dsnList.Any(Function(p) p.Trim() = DSN)) Then dsnList.Add(DSN)
                 End If
             Loop
+            SQLFreeHandle(1, henv)
 
         End If
         Return dsnList
@@ -207,6 +209,7 @@ Public Class seltevan_odbc
             af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
         Catch ex As Exception
+            If af_odbc_connection1 IsNot Nothing Then af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
             Return return_table
         End Try
@@ -232,6 +235,7 @@ Public Class seltevan_odbc
             af_ss_connection1.Close()
             af_ss_connection1 = Nothing
         Catch ex As Exception
+            If af_ss_connection1 IsNot Nothing Then af_ss_connection1.Close()
             af_ss_connection1 = Nothing
             Return return_table
         End Try
@@ -248,6 +252,7 @@ Public Class seltevan_odbc
             af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
         Catch ex As Exception
+            If af_odbc_connection1 IsNot Nothing Then af_odbc_connection1.Close()
             af_odbc_connection1 = Nothing
             Return return_table
         End Try
@@ -279,15 +284,18 @@ Public Class seltevan_odbc
     End Sub
     Public Shared Function return_sql_server_database_names(ByVal seltevan_connection As exisf040) As DataTable
         Dim dt As New DataTable("names")
+        Dim ss_connection As SqlClient.SqlConnection = Nothing
         Try
-            Dim ss_connection As SqlClient.SqlConnection = get_ss_connection(seltevan_connection, True)
+            ss_connection = get_ss_connection(seltevan_connection, True)
             ss_connection.Open()
             ' Ids 1 to 4 are the system databases master, tempdb, model and msdb, so only user
             ' databases are listed.
             Dim da As New SqlDataAdapter("SELECT [name] FROM sys.databases where database_id > 4", ss_connection)
             da.Fill(dt)
+            ss_connection.Close()
             Return dt
         Catch ex As Exception
+            If ss_connection IsNot Nothing Then ss_connection.Close()
             MsgBox(ex.Message)
             ' On failure the table still has a name column, with one row carrying the error text
             ' in place of a database name.
@@ -339,6 +347,8 @@ Public Class seltevan_odbc
 
                     Dim dt As New DataTable
                     dt = odbcDataReader.GetSchemaTable
+                    ' A statement with no result set, such as an update, has no schema table: no columns.
+                    If dt Is Nothing Then dt = New DataTable
 
                     'Find out how many columns there are
                     For rows = 0 To dt.Rows.Count - 1
@@ -383,7 +393,9 @@ Public Class seltevan_odbc
             End If
         Catch ex As Exception
             ' Errors return as data, a one-cell table named ERROR, rather than as an exception.
-            ' Callers tell failure by the table name or its column.
+            ' Callers tell failure by the table name or its column. Closing the connection rolls
+            ' back its open transaction.
+            If ss_connection IsNot Nothing Then ss_connection.Close()
             Dim ErrorDt As New DataTable("ERROR")
             ErrorDt.Columns.Add("ERROR")
             Dim ls As New List(Of String)
@@ -463,6 +475,8 @@ Public Class seltevan_odbc
                 Dim row_number As Integer = 1
                 Dim dt As New DataTable
                 dt = odbcDataReader.GetSchemaTable
+                ' A statement with no result set, such as an update, has no schema table: no columns.
+                If dt Is Nothing Then dt = New DataTable
                 'Find out how many columns there are
                 For rows = 0 To dt.Rows.Count - 1
                     col_name = dt.Rows(rows)(0).ToString
@@ -493,6 +507,7 @@ Public Class seltevan_odbc
                 odbcDataReader.Close()
             End If
         Catch ex As Exception
+            If af_odbc_connection1 IsNot Nothing Then af_odbc_connection1.Close()
             Dim ErrorDt As New DataTable("ERROR")
             ErrorDt.Columns.Add("ERROR")
             Dim ls As New List(Of String)
@@ -558,6 +573,8 @@ Public Class seltevan_odbc
                     Dim sqlDataReader As SqlClient.SqlDataReader = return_query.ExecuteReader()
                     Dim dt As New DataTable
                     dt = sqlDataReader.GetSchemaTable
+                    ' A statement with no result set, such as an update, has no schema table: no columns.
+                    If dt Is Nothing Then dt = New DataTable
                     Dim listOfHeaders As New List(Of String)
                     ' One row with one slot per column, so writes by field index stay in range.
                     ' GetUpperBound(0) is 0, so each fetched row overwrites that same row.
@@ -597,6 +614,7 @@ Public Class seltevan_odbc
 
         Catch ex As Exception
             ' Error form: one row, two columns, ERROR in the first and the message in the second.
+            If s_sqlConnection IsNot Nothing Then s_sqlConnection.Close()
             ReDim returnarr(0, 1)
             returnarr(0, 0) = "ERROR"
             returnarr(0, 1) = ex.Message
@@ -654,6 +672,8 @@ Public Class seltevan_odbc
                 Dim row_number As Integer = 1
                 Dim dt As New DataTable
                 dt = odbcDataReader.GetSchemaTable
+                ' A statement with no result set, such as an update, has no schema table: no columns.
+                If dt Is Nothing Then dt = New DataTable
                 Dim listOfHeaders As New List(Of String)
 
                 ReDim returnarr(0, dt.Rows.Count - 1)
@@ -689,14 +709,15 @@ Public Class seltevan_odbc
                 dataList = Nothing
             End If
         Catch ex As Exception
+            If af_odbc_connection1 IsNot Nothing Then af_odbc_connection1.Close()
             ReDim returnarr(0, 1)
             returnarr(0, 0) = "ERROR"
             returnarr(0, 1) = ex.Message
             Return returnarr
         End Try
-        ' An upper bound of 0 on the second dimension means one column; that grid becomes a single
+        ' No query run (no grid), or a statement with no result set (no columns), gives a single
         ' SUCCESS cell.
-        If returnarr.GetUpperBound(1) = 0 Then
+        If returnarr Is Nothing OrElse returnarr.GetUpperBound(1) < 0 Then
             ReDim returnarr(0, 0)
             returnarr(0, 0) = "SUCCESS!"
         End If

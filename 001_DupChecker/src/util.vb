@@ -164,9 +164,11 @@ Public Class util
                 Else
                     lenOfdelimiter = -1
                 End If
-            ElseIf inString = False AndAlso Not delimiter Is Nothing AndAlso String.Compare(expression.Substring(i, delimiter.Length), delimiter, ignoreCase) = 0 Then
+            ElseIf inString = False AndAlso Not delimiter Is Nothing AndAlso String.Compare(expression, i, delimiter, 0, delimiter.Length, ignoreCase) = 0 Then
+                ' The next field starts after the whole delimiter, however long.
                 myAL.Add(expression.Substring(ignore, (i - ignore + lenOfdelimiter)))
-                ignore = i + 1
+                ignore = i + Math.Max(delimiter.Length, 1)
+                i = ignore - 1
                 lenOfdelimiter = 0
             End If
         Next i

@@ -16,13 +16,16 @@ Public Class BatchTests
         Assert.Equal("1", control_of(Of MaskedTextBox)(batch, "TBthreads").Text.Trim)
         control_of(Of RadioButton)(batch, "RBsemicolon").Checked = True
         control_of(Of TextBox)(batch, "TBmaxrecs").Text = "500"
+        ' An output file of its own, in a folder whose name has a space.
+        control_of(Of CheckBox)(batch, "CBoverridefileinbatchmode").Checked = True
+        batch.GetType.GetField("batch_output_filename", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(batch, Path.Combine(folder, "my results", "out.txt"))
         Dim messages As New List(Of String)
         answering(Function() call_private(batch, "GNBbatchmode_Click", batch, EventArgs.Empty), messages, DialogResult.No, Path.Combine(folder, "nightly run.bat"))
 
         Assert.Equal({"Do you want to execute your .bat command now?"}, messages)
         Dim bat As String() = File.ReadAllLines(Path.Combine(folder, "nightly_run.bat"))
         Assert.Equal("CD /D " & folder, bat(0))
-        Assert.Equal("ZenvaTo.exe -i nightly_run.ini -o True -n 500", bat(2))
+        Assert.Equal("ZenvaTo.exe -i nightly_run.ini -o True -n 500 -f """ & Path.Combine(folder, "my results", "out.txt") & """", bat(2))
         Assert.True(File.Exists(Path.Combine(folder, "data", "synonyms.txt")) AndAlso Directory.Exists(Path.Combine(folder, "results")))
         Dim ini As String() = File.ReadAllLines(Path.Combine(folder, "nightly_run.ini"))
         Assert.Equal(3, ini.Length)

@@ -16,6 +16,12 @@ Public Class DatabaseTests
             .password = "dupchecker", .dsn = "", .table_qualifier_left = """"c, .table_qualifier_right = """"c}
         Assert.Equal({"public.people"}, listed(pg, "tables"))
         Assert.Equal({"public.leeds_people"}, listed(pg, "views"))
+        ' A table saved with its schema is selected again when the list opens.
+        pg.table_name = "public.""people"""
+        Global.DupChecker.DupChecker.vl_connection = pg
+        Using st As New SelectTable(main_window, "tables")
+            Assert.Equal("Set table as datasource: public.""people""", control_of(Of System.Windows.Forms.Control)(st, "GNBsavesettings").Text)
+        End Using
         Dim maria As New ZenvaTo.exisf040 With {.type = "O"c, .dsn = "crm_mariadb", .user_id = "dupchecker", .password = "dupchecker",
             .table_qualifier_left = "["c, .table_qualifier_right = "]"c}
         Assert.Contains(".people", listed(maria, "tables"))

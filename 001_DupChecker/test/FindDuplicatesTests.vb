@@ -46,6 +46,16 @@ Public Class FindDuplicatesTests
     End Sub
 
     <Fact>
+    Public Sub A_column_past_the_end_of_the_rows_fails_the_run_with_its_error()
+        use_flat_file(people_file(people))
+        Global.DupChecker.DupChecker.vl_connection.output_file_name = Path.GetTempFileName()
+        Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 5, .col_name = "Phone", .search_value = ""})
+        Global.DupChecker.DupChecker.error_log.Clear()
+        Call New FindDuplicates(main_window).run_batch(False, "ALL")
+        Assert.NotEmpty(Global.DupChecker.DupChecker.error_log)
+    End Sub
+
+    <Fact>
     Public Sub Excel_output_holds_the_options_the_groups_and_green_matching_columns()
         use_flat_file(people_file(people))
         Dim con = Global.DupChecker.DupChecker.vl_connection

@@ -107,17 +107,21 @@ Public Class SearchTests
 
     ''' <summary>
     ''' Clicks Manual search, waits for the run and returns the result window it opened (Nothing
-    ''' when none opened). cancel asks the run to stop as soon as it has started.
+    ''' when none opened). cancel asks the run to stop as soon as it has started; messages, when
+    ''' given, takes the message boxes' texts, which are otherwise expected to be none.
     ''' </summary>
-    Private Shared Function manual_search(Optional ByVal cancel As Boolean = False) As Form
+    Private Shared Function manual_search(Optional ByVal cancel As Boolean = False, Optional ByVal messages As List(Of String) = Nothing) As Form
         Dim main As Global.DupChecker.DupChecker = main_window
         ' The run reports back to this thread, as to the program's window thread.
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim worker = CType(main.GetType.GetProperty("BackgroundWorker1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(main), BackgroundWorker)
         Dim before As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form))
-        Dim messages As New List(Of String)
+        Dim expect_none As Boolean = messages Is Nothing
+        If expect_none Then messages = New List(Of String)
         answering(Function()
                       call_private(main, "GBmanualsearch_Click", main, EventArgs.Empty)
+                      ' A second click while the search runs is ignored.
+                      If worker.IsBusy Then call_private(main, "GBmanualsearch_Click", main, EventArgs.Empty)
                       If cancel Then worker.CancelAsync()
                       Do While worker.IsBusy
                           Application.DoEvents()
@@ -125,7 +129,7 @@ Public Class SearchTests
                       Loop
                       Return True
                   End Function, messages)
-        Assert.Empty(messages)
+        If expect_none Then Assert.Empty(messages)
         Return Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) Not before.Contains(f))
     End Function
 
@@ -151,6 +155,24 @@ Public Class SearchTests
         search_for(people_file(Enumerable.Range(1, 3000).Select(Function(i) "Person " & i & ",Leeds").ToArray), "Person 2999")
         Assert.Null(manual_search(cancel:=True))
         Assert.Contains("Person 2999=0", names_and_scores(manual_search()))
+    End Sub
+
+    <Fact>
+    Public Sub A_failed_search_shows_its_error_and_no_results_and_the_next_search_reloads()
+        ' An XML row without a City has an empty cell, which the City filter cannot read.
+        Dim f As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xml")
+        Dim people As String = "<people><person><Name>Jim Wilson</Name><City>Leeds</City></person><person><Name>James Wilson</Name>{0}</person></people>"
+        File.WriteAllText(f, String.Format(people, ""))
+        Global.DupChecker.DupChecker.vl_connection = New ZenvaTo.exisf040 With {.type = "X"c, .file_name = f, .trigram = True, .trackball_field = 10, .reporting_interval = 1}
+        Global.DupChecker.DupChecker.vl_columns = New List(Of columns) From {New columns With {.col_number = 0, .col_name = "Name", .search_value = "Jim Wilson"},
+            New columns With {.col_number = 1, .col_name = "City", .filter_only = True, .filter_value = "L*"}}
+        main_window.reset_columns_description()
+        Dim messages As New List(Of String)
+        Assert.Null(manual_search(messages:=messages))
+        Assert.Single(messages, Function(m) m.StartsWith("Error: "))
+        ' With the file mended and the columns as they were, the search reads it again.
+        File.WriteAllText(f, String.Format(people, "<City>York</City>"))
+        Assert.Equal({"Jim Wilson=0"}, names_and_scores(manual_search()))
     End Sub
 
     <Fact>

@@ -59,6 +59,14 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
+    Public Sub A_setting_is_saved_under_levels_that_do_not_exist_yet()
+        Dim hive As String = "Test" & Guid.NewGuid.ToString("N") & "\dupchecker\"
+        Dim store As New registry
+        Assert.Equal("", store.write_registry_valye(hive, "_columns", "kept"))
+        Assert.Equal("kept", store.read_registry_value(hive, "_columns", "0"))
+    End Sub
+
+    <Fact>
     Public Sub Clear_all_settings_leaves_a_state_that_restores_empty()
         use_flat_file(people_file("John Smith,Leeds"))
         Global.DupChecker.DupChecker.vl_columns.Add(New columns With {.col_number = 1, .col_name = "Name", .search_value = "x"})

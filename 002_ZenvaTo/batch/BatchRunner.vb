@@ -19,7 +19,8 @@ Module BatchRunner
                 Case "-o" : options = String.Equals(args(i + 1), "True", StringComparison.OrdinalIgnoreCase)
                 Case "-n" : records = args(i + 1)
                 Case "-f"
-                    ' The .bat writes the output name last and unquoted, so it takes the rest.
+                    ' The .bat writes the output name last, quoted; the rest is taken so that a name
+                    ' with spaces typed without quotes still works.
                     output = String.Join(" ", args.Skip(i + 1))
                     Exit While
             End Select

@@ -211,8 +211,10 @@ Public Class acl
             Dim track As String
             Dim rowid As Integer
             While Not fil_reader.EndOfStream
-
-                fil_reader.Read(route, 0, length_of_each_record)
+                ' Cleared first, so a short last record keeps nothing of the one before it. With
+                ' no columns the width is 0, nothing is read and the loop ends.
+                Array.Clear(route, 0, route.Length)
+                If fil_reader.Read(route, 0, length_of_each_record) = 0 Then Exit While
 
                 track = New String(route)
                 track = Encoding.ASCII.GetString(Encoding.Unicode.GetBytes(route))
@@ -256,6 +258,7 @@ Public Class acl
            
         Catch ex As Exception
             ' Any failure discards the rows read so far and returns the one-column ERROR table.
+            If fil_reader IsNot Nothing Then fil_reader.Close()
             dt = return_error_table(ex.Message)
         End Try
 go_back:
@@ -316,8 +319,9 @@ go_back:
             record_counter = 0
             number_of_acl_columns = 1
             While Not fil_reader.EndOfStream
-
-                fil_reader.Read(route, 0, length_of_each_record)
+                ' As in return_acl_data: no stale characters, and no endless loop at width 0.
+                Array.Clear(route, 0, route.Length)
+                If fil_reader.Read(route, 0, length_of_each_record) = 0 Then Exit While
                 starting_position = 1
                 number_of_acl_columns = 0
                 Dim lst As New List(Of String)
@@ -375,6 +379,7 @@ go_back:
 
         Catch ex As Exception
             ' On failure the rows read are dropped and the 1-by-2 error array is returned.
+            If fil_reader IsNot Nothing Then fil_reader.Close()
             str_array = return_error_array(ex.Message)
         End Try
 

@@ -172,7 +172,7 @@ Public Class data_table_to_seltevan
             zip.Close()
 
             ' Load compressed data into byte array.
-            Dim b_out As Byte() = ms.GetBuffer
+            Dim b_out As Byte() = ms.ToArray
             Return b_out
         Catch ex As Exception
 

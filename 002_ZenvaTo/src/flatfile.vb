@@ -79,7 +79,8 @@ Public Class flatfile
                 lnedata = str.ReadLine
                 apc = apc + 1
                 If apc >= intLineNumberToStartReading Then
-                    If String.IsNullOrEmpty(textqualifier) = False Then
+                    ' As in filecheck_ok, no qualifier (Nothing) or a space means a plain Split.
+                    If textqualifier <> Nothing AndAlso textqualifier <> " "c Then
                         linedatadata = util.mySplit(lnedata, delimiter, textqualifier, True)
                     Else
                         linedatadata = Split(lnedata, delimiter)
@@ -161,6 +162,7 @@ Public Class flatfile
             ils = Nothing
             Return aray
         Catch ex As Exception
+            str.Close()
             Dim tstr(0, 2) As String
             tstr(0, 0) = "ERROR"
             tstr(0, 1) = "ERROR: " + ex.Message
@@ -205,7 +207,7 @@ Public Class flatfile
                 linedata = str.ReadLine
                 ints = ints + 1
                 If ints >= intLineNumberToStartReading Then
-                    If String.IsNullOrEmpty(textqualifier) = False Then
+                    If textqualifier <> Nothing AndAlso textqualifier <> " "c Then
                         linedatadata = util.mySplit(linedata, delimiter, textqualifier, True)
                     Else
                         linedatadata = Split(linedata, delimiter)
@@ -255,6 +257,7 @@ Public Class flatfile
             End While
             str.Close()
         Catch ex As Exception
+            str.Close()
             Dim dbterror As New DataTable("ERROR")
             dbterror.Columns.Add("ERROR")
             Dim ckl As New List(Of String)
@@ -326,9 +329,9 @@ Public Class flatfile
                     ' holds the names, and the last column stays Nothing.
                     ReDim arr2(dt.Rows.Count, dt.Columns.Count)
                 Else
-                    ' With a limit N the grid has N+1 rows. When the table has fewer rows than N,
-                    ' the unused rows stay Nothing.
-                    ReDim arr2(numberofrows, dt.Columns.Count)
+                    ' With a limit N the grid has N+1 rows, or one more than the table's rows when it
+                    ' has fewer, so no row stays Nothing.
+                    ReDim arr2(Math.Min(numberofrows, dt.Rows.Count), dt.Columns.Count)
                 End If
                 Dim ssr As Integer = 0
                 For Each col As DataColumn In dt.Columns
@@ -421,9 +424,8 @@ Public Class flatfile
                 For Each x As DataRow In dt.Rows
                     er.ImportRow(x)
                     cr = cr + 1
-                    ' The row that passes the limit has already been imported. numberofrows = 10
-                    ' returns 11 rows.
-                    If cr > numberofrows Then
+                    ' numberofrows = 10 returns 10 rows.
+                    If cr >= numberofrows Then
                         Exit For
                     End If
                 Next

@@ -41,7 +41,8 @@ Public Class registry
     ''' </summary>
     Function write_registry_valye(ByVal software As String, ByVal inregkey As String, ByVal invalue As String, Optional ByVal withencryption As Boolean = False) As String
 
-        Dim savekey As RegistryKey
+        ' The first level is made under HKEY_CURRENT_USER itself, which Close leaves open.
+        Dim savekey As RegistryKey = Microsoft.Win32.Registry.CurrentUser
         Dim tmparr() As String = Split(software, "\")
         Dim tmps As String = ""
         ' Each pass adds one segment. For example, "Software\A\B" opens "Software", then
@@ -56,10 +57,11 @@ Public Class registry
                 If tmpkey Is Nothing Then
                     ' The missing level is created as a child of the key opened in the
                     ' previous pass, then reopened writable by its full path.
-                    savekey.CreateSubKey(tmparr(i))
+                    savekey.CreateSubKey(tmparr(i)).Close()
                     savekey.Close()
                     savekey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(tmps, True)
                 Else
+                    savekey.Close()
                     savekey = tmpkey
                 End If
             Catch ex As Exception

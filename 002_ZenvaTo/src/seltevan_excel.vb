@@ -43,9 +43,10 @@ Public Class seltevan_excel
     ''' rather than an empty list.
     ''' </summary>
     Public Shared Function return_excel_workbooks(ByVal excel_filename As String) As List(Of String)
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
         Try
             Dim workbooklist As New List(Of String)
-            Dim excel As New Microsoft.Office.Interop.Excel.ApplicationClass
+            excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
             Dim safe_to_update As Object = True
@@ -69,6 +70,9 @@ Public Class seltevan_excel
             releaseObject(excel)
             Return workbooklist
         Catch ex As Exception
+            ' Excel quits on a failure too, closing the workbook it may hold.
+            If excel IsNot Nothing Then excel.Quit()
+            releaseObject(excel)
             Return Nothing
         End Try
     End Function
@@ -81,8 +85,9 @@ Public Class seltevan_excel
         ' Runs before the Try, so a Nothing sheet name throws to the caller instead of returning
         ' "".
         workbook = workbook.Trim
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
         Try
-            Dim excel As New Microsoft.Office.Interop.Excel.ApplicationClass
+            excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
             Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename)
@@ -104,6 +109,8 @@ Public Class seltevan_excel
 
             Return range
         Catch ex As Exception
+            If excel IsNot Nothing Then excel.Quit()
+            releaseObject(excel)
             Return ""
         End Try
     End Function
@@ -144,8 +151,9 @@ Public Class seltevan_excel
         Else
             maxrowread = True
         End If
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
         Try
-            Dim excel As New Microsoft.Office.Interop.Excel.ApplicationClass
+            excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
             Dim safe_to_update As Object = True
@@ -182,10 +190,10 @@ Public Class seltevan_excel
 
                         If TypeOf (singlearea.Value(Missing.Value)) Is System.Array Then
                             bfrvalues = singlearea.Value(Missing.Value)
-                        ElseIf TypeOf (singlearea.Value(Missing.Value)) Is String Then
-                            ' A one-cell area returns a scalar, not an array. Placing the string
-                            ' at (1,1) of a 0-based 2x2 array lets the 1-based loops below read
-                            ' exactly one row and one column.
+                        Else
+                            ' A one-cell area returns a scalar (text, number or date), not an
+                            ' array. Placing it as a string at (1,1) of a 0-based 2x2 array lets the
+                            ' 1-based loops below read exactly one row and one column.
                             Dim str(1, 1) As String
                             str(0, 0) = " "
                             str(0, 1) = CType(singlearea.Value(Missing.Value), String)
@@ -237,9 +245,9 @@ Public Class seltevan_excel
                                 For column = 1 To bfrvalues.GetUpperBound(1)
                                     values(column - 1) = bfrvalues(row, column)
                                 Next
-                                For Each val2 As String In values
-                                    If Not String.IsNullOrEmpty(val2) Then
-                                        val2 = val2.Trim
+                                For i As Integer = 0 To values.Length - 1
+                                    If Not String.IsNullOrEmpty(values(i)) Then
+                                        values(i) = values(i).Trim
                                     End If
                                 Next
 
@@ -291,6 +299,8 @@ we_are_done:
             releaseObject(excel)
             Return exceltable
         Catch ex As Exception
+            If excel IsNot Nothing Then excel.Quit()
+            releaseObject(excel)
             ' The message reports rownumber, the last sheet row reached before the failure.
             Dim badtable As New DataTable
             badtable.TableName = "ERROR"
@@ -325,8 +335,9 @@ we_are_done:
         Else
             maxrowread = True
         End If
+        Dim excel As Microsoft.Office.Interop.Excel.ApplicationClass = Nothing
         Try
-            Dim excel As New Microsoft.Office.Interop.Excel.ApplicationClass
+            excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
             Dim safe_to_update As Object = True
@@ -334,8 +345,11 @@ we_are_done:
             Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, safe_to_update, Missing.Value, Missing.Value, Missing.Value, upd_links, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
             Dim usedrowcount As Integer = CType(workbook1.Worksheets(workbook), Microsoft.Office.Interop.Excel.Worksheet).UsedRange.Rows.Count
             ' ReDim Preserve can change only the last dimension. The row count is therefore fixed
-            ' here, and only the column count is widened once values are known.
-            Dim datatable2(usedrowcount - 1, 0) As String
+            ' here, and only the column count is widened once values are known. It is the rows a
+            ' row limit lets through, plus row 0 for the column numbers when the sheet has no titles.
+            Dim rowsread As Integer = usedrowcount
+            If CType(number_of_rows, Integer) <> 0 Then rowsread = Math.Min(usedrowcount, CType(number_of_rows, Integer) + If(hdrhastitles, 1, 0))
+            Dim datatable2(If(hdrhastitles, rowsread - 1, rowsread), 0) As String
             Dim increaserowloopby As Integer = 50000
 
             Dim bfr As Microsoft.Office.Interop.Excel.Range
@@ -360,7 +374,7 @@ we_are_done:
 
                         If TypeOf (singlearea.Value(Missing.Value)) Is System.Array Then
                             bfrvalues = singlearea.Value(Missing.Value)
-                        ElseIf TypeOf (singlearea.Value(Missing.Value)) Is String Then
+                        Else
                             Dim str(1, 1) As String
                             str(0, 0) = " "
                             str(0, 1) = CType(singlearea.Value(Missing.Value), String)
@@ -379,14 +393,17 @@ we_are_done:
                             hdrrowaddition = 1
 
                         End If
-                        For column = 1 To singlearea.Columns.Count
-                            If hdrhastitles = True Then
-                                datatable2(0, column - 1) = bfrvalues(1, column)
-                            Else
-                                datatable2(0, column - 1) = column.ToString
-                            End If
-                            data_table_added_successfully = True
-                        Next
+                        ' Row 0 is named from the first block only; a later block starts with data.
+                        If data_table_added_successfully = False Then
+                            For column = 1 To singlearea.Columns.Count
+                                If hdrhastitles = True Then
+                                    datatable2(0, column - 1) = bfrvalues(1, column)
+                                Else
+                                    datatable2(0, column - 1) = column.ToString
+                                End If
+                                data_table_added_successfully = True
+                            Next
+                        End If
                         releaseObject(singlearea)
                         For row = 1 To bfrvalues.GetUpperBound(0)
                             If rownumber > 1 Or (rownumber = 1 And hdrhastitles = False) Then
@@ -436,6 +453,8 @@ we_are_done:
             Return datatable2
 
         Catch ex As Exception
+            If excel IsNot Nothing Then excel.Quit()
+            releaseObject(excel)
             Dim strr(0, 1) As String
 
             strr(0, 0) = "Error"

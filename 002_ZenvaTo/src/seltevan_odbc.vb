@@ -11,6 +11,7 @@ Public Class seltevan_odbc
                  ByVal cbDescriptionMax As Int16,
                                                            ByRef pcbDescription As Int16) As Int16
   Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As Int32) As Int16
+  Private Declare Function SQLFreeEnv Lib "ODBC32.DLL" (ByVal env As Int32) As Int16
 
   Const SQL_SUCCESS As Integer = 0
   Const SQL_FETCH_NEXT As Integer = 1
@@ -54,6 +55,7 @@ Public Class seltevan_odbc
         Console.WriteLine("")
       End If
     End While
+    SQLFreeEnv(henv)
     Console.WriteLine()
   End Sub
   Public Shared Function GetUserSystemDSN() As List(Of String)
@@ -97,16 +99,19 @@ Public Class seltevan_odbc
 
       End If
     End While
+    SQLFreeEnv(henv)
     Return ds
   End Function
   Public Shared Function get_ss_connection(ByVal seltevan_connection As exisf040,
                                   Optional ByVal ignore_database As Boolean = False) As SqlClient.SqlConnection
     Dim ss_connection As New SqlClient.SqlConnection
     If Not seltevan_connection.integrated Then
-      ss_connection.ConnectionString = "Data Source=" & seltevan_connection.server.Trim & ";uid=" & seltevan_connection.user_id.Trim & ";pwd=" & seltevan_connection.password.Trim & ";Connect Timeout=10;Initial Catalog=" & seltevan_connection.database.Trim
+      ss_connection.ConnectionString = "Data Source=" & seltevan_connection.server.Trim & ";uid=" & seltevan_connection.user_id.Trim & ";pwd=" & seltevan_connection.password.Trim & ";Connect Timeout=10"
     Else
-      ss_connection.ConnectionString = "Data Source=" & seltevan_connection.server.Trim & ";Persist Security Info=False;Integrated Security=true;Connect Timeout=10;Initial Catalog=" & seltevan_connection.database.Trim
+      ss_connection.ConnectionString = "Data Source=" & seltevan_connection.server.Trim & ";Persist Security Info=False;Integrated Security=true;Connect Timeout=10"
     End If
+    ' ignore_database leaves out Initial Catalog, so the login's default database is used.
+    If Not ignore_database Then ss_connection.ConnectionString &= ";Initial Catalog=" & seltevan_connection.database.Trim
 
 
     Return ss_connection
@@ -232,6 +237,8 @@ Public Class seltevan_odbc
           Dim srdr As SqlClient.SqlDataReader = s_mycommand.ExecuteReader()
           Dim schemadatatable As New DataTable
           schemadatatable = srdr.GetSchemaTable
+          ' A statement with no result set, such as an update, has no schema table: no columns.
+          If schemadatatable Is Nothing Then schemadatatable = New DataTable
           For i = 0 To schemadatatable.Rows.Count - 1
             ' Column 0 of GetSchemaTable is ColumnName.
             tmp_column_name = schemadatatable.Rows(i).Item(0).ToString
@@ -282,7 +289,8 @@ Public Class seltevan_odbc
       End If
     Catch ex As Exception
       ' Errors come back as data, not as an exception: a table named ERROR with one ERROR column
-      ' holding the message.
+      ' holding the message. Closing the connection rolls back its open transaction.
+      If ss_connection IsNot Nothing Then ss_connection.Close()
       Dim error_message As New DataTable("ERROR")
       error_message.Columns.Add("ERROR")
       Dim values As New List(Of String)
@@ -367,6 +375,8 @@ Public Class seltevan_odbc
 
         Dim schemadatatable As New DataTable
         schemadatatable = srdr.GetSchemaTable
+        ' A statement with no result set, such as an update, has no schema table: no columns.
+        If schemadatatable Is Nothing Then schemadatatable = New DataTable
         For i = 0 To schemadatatable.Rows.Count - 1
           tmp_column_name = schemadatatable.Rows(i).Item(0).ToString
           counter = 1
@@ -406,6 +416,7 @@ Public Class seltevan_odbc
 
       End If
     Catch ex As Exception
+      If dsn IsNot Nothing Then dsn.Close()
       Dim error_message As New DataTable("ERROR")
       error_message.Columns.Add("ERROR")
       Dim values As New List(Of String)
@@ -475,6 +486,8 @@ Public Class seltevan_odbc
           Dim srdr As SqlClient.SqlDataReader = s_mycommand.ExecuteReader()
           Dim schemadatatable As New DataTable
           schemadatatable = srdr.GetSchemaTable
+          ' A statement with no result set, such as an update, has no schema table: no columns.
+          If schemadatatable Is Nothing Then schemadatatable = New DataTable
           Dim column_names As New List(Of String)
           ReDim str(0, schemadatatable.Rows.Count - 1)
           For i = 0 To schemadatatable.Rows.Count - 1
@@ -517,6 +530,7 @@ Public Class seltevan_odbc
       End If
     Catch ex As Exception
       ' On failure the grid is one row, with ERROR in column 0 and the message in column 1.
+      If ss_connection IsNot Nothing Then ss_connection.Close()
       ReDim str(0, 1)
       str(0, 0) = "ERROR"
       str(0, 1) = ex.Message
@@ -580,6 +594,8 @@ Public Class seltevan_odbc
 
         Dim schemadatatable As New DataTable
         schemadatatable = srdr.GetSchemaTable
+        ' A statement with no result set, such as an update, has no schema table: no columns.
+        If schemadatatable Is Nothing Then schemadatatable = New DataTable
         Dim column_names As New List(Of String)
 
         ReDim str(0, schemadatatable.Rows.Count - 1)
@@ -620,14 +636,15 @@ Public Class seltevan_odbc
 
       End If
     Catch ex As Exception
+      If dsn IsNot Nothing Then dsn.Close()
       ReDim str(0, 1)
       str(0, 0) = "ERROR"
       str(0, 1) = ex.Message
       Return str
     End Try
-    ' Upper bound 0 means one column, so a one-column result is also replaced by the single
+    ' No query run (no grid), or a statement with no result set (no columns), gives the single
     ' SUCCESS! cell.
-    If str.GetUpperBound(1) = 0 Then
+    If str Is Nothing OrElse str.GetUpperBound(1) < 0 Then
       ReDim str(0, 0)
       str(0, 0) = "SUCCESS!"
     End If
@@ -660,6 +677,7 @@ Public Class seltevan_odbc
       dsn.Open()
       mySA = New SqlClient.SqlDataAdapter("SELECT [name] FROM master.dbo.sysdatabases WHERE dbid > 6 ", dsn)
       mySA.Fill(dt)
+      dsn.Close()
       Return dt
     Catch ex As Exception
       MsgBox(ex.Message)

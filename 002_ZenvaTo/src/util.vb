@@ -184,15 +184,16 @@ Public Class util
                 End If
 
             ElseIf Not inQualifier AndAlso delimiter IsNot Nothing _
-                AndAlso String.Compare(expression.Substring(i, delimiter.Length), _
-                    delimiter, ignoreCase) = 0 _
+                AndAlso String.Compare(expression, i, _
+                    delimiter, 0, delimiter.Length, ignoreCase) = 0 _
             Then
 
                 ' at the end of a non-qualified section
                 ' (i.e. we are at the delimiter), add the current element to the output
-                ' array and start the next element after the delimiter
+                ' array and start the next element after the whole delimiter
                 arrayList.Add(expression.Substring(elementCount, i - elementCount + offset))
-                elementCount = i + 1
+                elementCount = i + Math.Max(delimiter.Length, 1)
+                i = elementCount - 1
                 offset = 0
 
 

@@ -32,6 +32,23 @@ Public Class AclExcelTests
         Assert.Equal("ERROR", data_table_to_seltevan.get_data(con, 0).Columns(0).ColumnName)
     End Sub
 
+    <Fact>
+    Public Sub Acl_short_last_record_keeps_nothing_of_the_one_before_and_a_table_without_columns_ends()
+        Dim dir As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString)).FullName
+        File.WriteAllText(Path.Combine(dir, "PEOPLE.ACL"), dictionary & "^FORMAT FIL NONE TABLE NONE.FIL" & vbLf & "^LAYOUT NONE 0 D.T." & vbLf)
+        File.WriteAllText(Path.Combine(dir, "PEOPLE.FIL"), "1    John Smith          Leeds          " & "2    Jo")
+        File.WriteAllText(Path.Combine(dir, "NONE.FIL"), "anything")
+        Dim con As New exisf040 With {.type = "C"c, .acl_dictionary_file_name = Path.Combine(dir, "PEOPLE.ACL"),
+            .file_name = Path.Combine(dir, "PEOPLE.FIL"), .table_name = "PEOPLE.FIL"}
+        Dim dt As DataTable = data_table_to_seltevan.get_data(con, 0)
+        Assert.Equal({"2", "Jo", ""}, dt.Rows(1).ItemArray.Select(Function(v) CStr(v)).ToArray)
+        Assert.Equal("", data_table_to_seltevan.get_data_array(con, 0)(2, 2))
+        con.file_name = Path.Combine(dir, "NONE.FIL")
+        con.table_name = "NONE.FIL"
+        Assert.True(Threading.Tasks.Task.Run(Function() data_table_to_seltevan.get_data(con, 0)).Wait(20000))
+        Assert.True(Threading.Tasks.Task.Run(Function() data_table_to_seltevan.get_data_array(con, 0)).Wait(20000))
+    End Sub
+
     Private Shared Function excel_connection(ByVal file_name As String, ByVal sheet As String) As exisf040
         Dim con As New exisf040 With {.type = "E"c, .file_name = file_name, .worksheet = sheet, .skip_first_record = True}
         con.worksheet_columns = seltevan_excel.return_excel_columns(file_name, sheet)
@@ -58,6 +75,28 @@ Public Class AclExcelTests
         Assert.Equal("37", dt.Rows(1)("Age"))
         Dim arr As String(,) = data_table_to_seltevan.get_data_array(con, 0)
         Assert.Equal("John Smith", arr(1, 0))
+        ' A limit gives that many records and no empty ones after them.
+        Assert.Equal(1, data_table_to_seltevan.get_data_array(con, 1).GetUpperBound(0))
+        ' Without titles row 0 numbers the columns and every sheet row is a record.
+        con.skip_first_record = False
+        arr = data_table_to_seltevan.get_data_array(con, 0)
+        Assert.Equal({"1", "Name", "John Smith", "Jane Doe"}, {arr(0, 0), arr(1, 0), arr(2, 0), arr(3, 0)})
+    End Sub
+
+    <Fact>
+    Public Sub Xlsx_longer_than_one_block_keeps_its_titles_in_the_array()
+        Dim f As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
+        Using wb As New XLWorkbook()
+            Dim ws As IXLWorksheet = wb.AddWorksheet("People")
+            ws.Cell(1, 1).Value = "Name"
+            For r As Integer = 2 To 50002
+                ws.Cell(r, 1).Value = "Person " & r
+            Next
+            wb.SaveAs(f)
+        End Using
+        Dim arr As String(,) = data_table_to_seltevan.get_data_array(excel_connection(f, "People"), 0)
+        Assert.Equal("Name", arr(0, 0))
+        Assert.Equal("Person 50002", arr(50001, 0))
     End Sub
 
     <Fact>

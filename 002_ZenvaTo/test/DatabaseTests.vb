@@ -23,6 +23,25 @@ Public Class DatabaseTests
     End Sub
 
     <Fact>
+    Public Sub Sql_text_that_updates_is_committed_and_a_one_column_result_is_kept()
+        Dim ss As New exisf040 With {.type = "S"c, .server = "localhost", .database = "crm", .user_id = "dupchecker", .password = "dupchecker",
+            .ODBC_type_selection = "S"c, .table_name = ""}
+        For Each con As exisf040 In {postgres(), ss}
+            con.ODBC_type_selection = "S"c
+            Try
+                con.sql_text = "update people set city = 'Ely' where id = 5"
+                Assert.Equal("Success!", data_table_to_seltevan.get_data(con, 0, 2, False).Columns(0).ColumnName)
+                con.sql_text = "select city from people where id = 5"
+                Dim arr As String(,) = data_table_to_seltevan.get_data_array(con, 0)
+                Assert.Equal({"city", "Ely"}, {arr(0, 0), arr(1, 0)})
+            Finally
+                con.sql_text = "update people set city = 'Crewe' where id = 5"
+                data_table_to_seltevan.get_data(con, 0, 2, False)
+            End Try
+        Next
+    End Sub
+
+    <Fact>
     Public Sub A_wrong_password_or_database_gives_the_error_table()
         Assert.Equal("ERROR", data_table_to_seltevan.get_data(postgres("wrong"), 0).TableName)
         Dim con As exisf040 = postgres()

@@ -54,6 +54,19 @@ Public Class FlatFileTests
     End Sub
 
     <Fact>
+    Public Sub Without_a_qualifier_an_empty_last_field_is_kept_and_a_failed_load_frees_the_file()
+        Dim f As String = write_file("Name,City" & vbLf & "Anne Hall," & vbLf & "Jane Doe,York" & vbLf)
+        Dim con As exisf040 = flat_connection(f)
+        con.text_qualifier = Nothing
+        Assert.Equal({"Anne Hall", "Jane Doe"}, data_table_to_seltevan.get_data(con, 0).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray)
+        Assert.Equal(2, data_table_to_seltevan.get_data_array(con, 0).GetUpperBound(0))
+        ' A repeated title fails the load, and the file can be written again at once.
+        File.WriteAllText(f, "Name,Name" & vbLf & "A,B" & vbLf)
+        Assert.Equal("ERROR", data_table_to_seltevan.get_data(con, 0).TableName)
+        File.WriteAllText(f, "Name,City" & vbLf)
+    End Sub
+
+    <Fact>
     Public Sub MySplit_keeps_qualified_delimiters_and_drops_the_qualifiers()
         Assert.Equal({"a", "b,c", "d"}, util.mySplit("a,""b,c"",d", ",", """", True))
         Assert.Equal({"a", "b", "c"}, util.mySplit("a;b;c", ";", "", True))
@@ -76,5 +89,8 @@ Public Class FlatFileTests
         Dim arr As String(,) = data_table_to_seltevan.get_data_array(con, 0)
         Assert.Equal("Name", arr(0, 0))
         Assert.Equal("Jane Doe", arr(2, 0))
+        ' A limit gives that many records, and no empty ones past the end of the file.
+        Assert.Equal(1, data_table_to_seltevan.get_data(con, 1).Rows.Count)
+        Assert.Equal(2, data_table_to_seltevan.get_data_array(con, 5).GetUpperBound(0))
     End Sub
 End Class
