@@ -1,10 +1,5 @@
-Imports EldeDor.util
-
 Partial Public Class DupChecker
     Inherits System.Windows.Forms.Form
-
-#Region "CONSTANTS"
-#End Region
 
 #Region "Delegates"
     ''' <summary>
@@ -13,11 +8,6 @@ Partial Public Class DupChecker
     Public Delegate Sub UpdateProgressDelegate(ByVal Message As String)
     Private Delegate Function delegate_show_columns_selector() As SelectColumns
     Private Delegate Function delegate_show_tables_selector(ByVal tabletype As String) As SelectTable
-#End Region
-
-#Region "VARIABLES"
-
-
 #End Region
 
     Private WithEvents GNBWarning As Ascend.Windows.Forms.GradientNavigationButton

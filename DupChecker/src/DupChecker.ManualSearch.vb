@@ -7,10 +7,6 @@ Imports System.Runtime.InteropServices
 Partial Public Class DupChecker
     Inherits System.Windows.Forms.Form
 
-#Region " Global variables "
-
-#End Region
-
     Private WithEvents GBcancel As Ascend.Windows.Forms.GradientNavigationButton
 
     Private Sub GNBselectview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectview.Click

@@ -1,11 +1,8 @@
 Imports System.Management
-Imports snd
-Imports snd.Soundex
 
 
 Imports Excel = Microsoft.Office.Interop.Excel
 Imports System.Drawing.Printing
-Imports TPTokeniser
 Imports System.Data.OleDb
 Imports Ascend.Windows.Forms
 

@@ -2,7 +2,6 @@ Imports Microsoft.Office.Interop
 Imports System.Data.Odbc
 Imports System.Management
 Imports System.Security.AccessControl
-Imports Ascend.Core
 Imports Ascend.Windows.Forms
 Partial Public Class DupChecker
     Inherits System.Windows.Forms.Form

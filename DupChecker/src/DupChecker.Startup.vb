@@ -1,7 +1,6 @@
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Xml.Serialization
-Imports m3global
 Imports System.Data.SqlClient
 Imports System.Management
 Imports System.Data.Odbc

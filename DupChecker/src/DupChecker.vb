@@ -1,6 +1,5 @@
 Imports System.Management
 Imports System.ServiceModel
-Imports ExcelODBC
 Imports Ascend.Windows.Forms
 Imports System.Data.SqlClient
 Imports System.Drawing.Drawing2D

@@ -1,5 +1,3 @@
-Imports snd
-
 Public Class flatfile
 
     Private Shared Function getIntegerFirstLineOfFF(ByVal instring As String) As Integer
