@@ -280,7 +280,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub GradientNavigationButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GBcancel.Click
+    Private Sub GBcancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GBcancel.Click
         BackgroundWorker1.CancelAsync()
         GBcancel.Visible = False
     End Sub
@@ -291,7 +291,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBpgpassword.TextChanged
+    Private Sub TBpgpassword_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBpgpassword.TextChanged
         If Not initial_load Then
             vl_connection.password = TBpgpassword.Text
         End If
@@ -318,7 +318,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBpgssl.CheckedChanged
+    Private Sub CBpgssl_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CBpgssl.CheckedChanged
         If Not initial_load Then
             vl_connection.ssl = CBpgssl.Checked
         End If
@@ -332,7 +332,7 @@ Partial Public Class DupChecker
         selecttable_Click(sender, e)
     End Sub
 
-    Private Sub Button1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Dim qform As New EnterSQL(Me)
         qform.Show()
     End Sub
@@ -538,7 +538,7 @@ Partial Public Class DupChecker
         showhelp(Me.HelpProvider1, "Getting Started With EldeDor.htm")
     End Sub
 
-    Private Sub GradientNavigationButton1_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles GradientNavigationButton1.Click
+    Private Sub GradientNavigationButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GradientNavigationButton1.Click
         showhelp(Me.HelpProvider1, "Select Columns.htm")
     End Sub
 
@@ -599,7 +599,7 @@ Partial Public Class DupChecker
         Application.Exit()
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
+    Private Sub LLacl_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LLacl.LinkClicked
         ' Opens the link as the other web links do, reporting a failure.
         gotoeldedor(sender, e)
     End Sub

@@ -133,7 +133,7 @@ Partial Public Class DupChecker
         End If
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBLflatfile.CheckedChanged
+    Private Sub RBLflatfile_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBLflatfile.CheckedChanged
         If RBLflatfile.Checked = True Then
             TBparams.SelectedTab = Me.TBparams.TabPages.Item(1)
             vl_connection.type = "F"
@@ -393,7 +393,7 @@ Partial Public Class DupChecker
         reset_screen()
     End Sub
 
-    Private Sub OFPaccess_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OFDaccess.FileOk
+    Private Sub OFDaccess_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OFDaccess.FileOk
         vl_connection.database = OFDaccess.FileName
         ' A new database invalidates the previously chosen table.
         vl_connection.table_name = ""
@@ -410,7 +410,7 @@ Partial Public Class DupChecker
 
     End Sub
 
-    Private Sub GNBxmlfileok(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OFDxml.FileOk
+    Private Sub OFDxml_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles OFDxml.FileOk
         vl_connection.file_name = OFDxml.FileName
         set_xml()
         reset_screen()
@@ -579,7 +579,7 @@ Partial Public Class DupChecker
         test_connection("F")
     End Sub
 
-    Private Sub BTtest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestexcel.Click
+    Private Sub GNBtestexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBtestexcel.Click
         ' Excel columns are read into worksheet_columns before the preview, using the titles
         ' checkbox as it stands on screen.
         Call seltevan_excel.return_excel_columns_background(vl_connection.file_name, vl_connection.worksheet, Me.CBexceltitles.Checked, vl_connection.worksheet_columns, ToolStripProgressBar1)
@@ -690,7 +690,7 @@ Partial Public Class DupChecker
     End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+    Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
         save_settings()
         MessageBox.Show("Connection settings saved!")
     End Sub

@@ -38,7 +38,7 @@ Partial Public Class DupChecker
         'terminate the application when the form closes
         Application.Exit()
     End Sub
-    Private Sub CategoryWizard_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub DupChecker_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
     End Sub
     Private Sub Updatecmb_worksheet(ByVal filename As String, ByVal worksheet As String)
         Dim colsheetnames As List(Of String)

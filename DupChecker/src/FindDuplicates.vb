@@ -103,7 +103,7 @@ Public Class FindDuplicates
             End If
         End If
     End Sub
-    Private Sub BTselectexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
+    Private Sub GNBselectoutputfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
         If DupChecker.vl_connection.output_to = "E" Then
             SaveFileDialog1.DefaultExt = "xls"
         Else
@@ -136,7 +136,7 @@ Public Class FindDuplicates
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
+    Private Sub GNBsavesettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBsavesettings.Click
         main_form.save_settings()
     End Sub
 

@@ -91,7 +91,7 @@ Public Class FindDuplicatesBatch
 
     End Sub
 
-    Private Sub CBoverridefileinbatchmode_CheckedChanged_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBoverridefileinbatchmode.CheckedChanged
+    Private Sub CBoverridefileinbatchmode_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBoverridefileinbatchmode.CheckedChanged
         If CBoverridefileinbatchmode.Checked Then
             GNBselectoutputfile.Enabled = True
             LBfileselected.Visible = True
@@ -141,7 +141,7 @@ Public Class FindDuplicatesBatch
     ''' <summary>
     ''' The default extension follows the current output type: xls for Excel, txt otherwise.
     ''' </summary>
-    Private Sub BTselectexcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
+    Private Sub GNBselectoutputfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GNBselectoutputfile.Click
         If DupChecker.vl_connection.batch_output_to = "E" Then
             SaveFileDialog1.DefaultExt = "xls"
         Else
@@ -262,7 +262,7 @@ Public Class FindDuplicatesBatch
     ''' <summary>
     ''' Closing is refused while the background worker runs.
     ''' </summary>
-    Private Sub FindDuplicates_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub FindDuplicatesBatch_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If BackgroundWorker1.IsBusy Then
             MsgBox("Please CANCEL main operation before closing this window")
             e.Cancel = True

@@ -88,7 +88,7 @@ Public Class FindDuplicatesTests
         Dim window As New FindDuplicates(main_window)
         Assert.True(control_of(Of RadioButton)(window, "RBspace").Checked)
         Assert.Equal("1", control_of(Of MaskedTextBox)(window, "TBthreads").Text.Trim)
-        call_private(window, "Button1_Click", window, EventArgs.Empty)
+        call_private(window, "GNBsavesettings_Click", window, EventArgs.Empty)
         answering(Function() New Global.DupChecker.DupChecker())
         Assert.Equal(" "c, Global.DupChecker.DupChecker.vl_connection.output_delimiter)
         Assert.Equal(1, Global.DupChecker.DupChecker.vl_connection.number_of_threads)
