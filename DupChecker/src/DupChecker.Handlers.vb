@@ -70,9 +70,7 @@ Partial Public Class DupChecker
 
 
         Dim newDataG As New DataGridView
-        ' The x offset comes from CNSTattemtsAllowed, which is 20, so changing that constant also
-        ' moves the grid.
-        newDataG.Location = New Point(CNSTattemtsAllowed, 70)
+        newDataG.Location = New Point(20, 70)
         newDataG.AllowUserToAddRows = False
 
         Dim ra As New BindingSource

@@ -606,7 +606,7 @@ Partial Public Class DupChecker
 
         dg.Visible = False
         dg.SuspendLayout()
-        dg.Location = New Point(CNSTattemtsAllowed, 70)
+        dg.Location = New Point(20, 70)
         dg.AllowUserToAddRows = False
         Dim my_dt As New DataTable
         ' D, Q and R leave the caption empty.
@@ -632,7 +632,7 @@ Partial Public Class DupChecker
         End Select
         p.Text = pf.Text
 
-        data_table_to_seltevan.ar(vl_connection, ToolStripProgressBar1, my_dt, CNSTattemtsAllowed, 2, True)
+        data_table_to_seltevan.ar(vl_connection, ToolStripProgressBar1, my_dt, 20, 2, True)
         ToolStripProgressBar1.Value = 0
         dg.DataSource = my_dt
         Dim bs As New BindingSource
