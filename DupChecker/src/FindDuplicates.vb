@@ -180,7 +180,7 @@ Public Class FindDuplicates
             Dim pct_divisor As Integer
 
             max_threads = DupChecker.vl_connection.number_of_threads
-            Dim started_threads As Boolean = False
+            Dim threads_finished As Boolean = False
             Dim total_trigrams As Integer = 0
             '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             '''''''''''''''         START HEAVY LIFTING ROUTINE First pass on the data '''''
@@ -188,22 +188,22 @@ Public Class FindDuplicates
             ' Trigram keys are case-sensitive, so "abc" and "ABC" are separate rows. tArray holds
             ' the record indices that contain the trigram.
             trigram_rec.CaseSensitive = True
-            Dim autoincr As New DataColumn
-            autoincr.DataType = GetType(System.String)
-            autoincr.ColumnName = "tgram"
+            Dim tgram_column As New DataColumn
+            tgram_column.DataType = GetType(System.String)
+            tgram_column.ColumnName = "tgram"
 
-            Dim tbcd As New DataColumn
-            tbcd.DataType = GetType(System.Int32())
-            tbcd.ColumnName = "tArray"
+            Dim tarray_column As New DataColumn
+            tarray_column.DataType = GetType(System.Int32())
+            tarray_column.ColumnName = "tArray"
 
-            Dim tbcd_index As New DataColumn
-            tbcd_index.DataType = GetType(System.Int32)
-            tbcd_index.ColumnName = "tmax"
-            trigram_rec.Columns.Add(autoincr)
-            trigram_rec.Columns.Add(tbcd)
-            trigram_rec.Columns.Add(tbcd_index)
+            Dim tmax_column As New DataColumn
+            tmax_column.DataType = GetType(System.Int32)
+            tmax_column.ColumnName = "tmax"
+            trigram_rec.Columns.Add(tgram_column)
+            trigram_rec.Columns.Add(tarray_column)
+            trigram_rec.Columns.Add(tmax_column)
             Dim pk(0) As DataColumn
-            pk(0) = autoincr
+            pk(0) = tgram_column
             ' The primary key is what lets pass 2 use Rows.Find.
             trigram_rec.PrimaryKey = pk
             Dim vl_columns_copy_no_filters_only As New List(Of columns)
@@ -329,7 +329,7 @@ Public Class FindDuplicates
             progabs = 0
 
             Me.BackgroundWorker1.ReportProgress(srcarr.GetUpperBound(0), "File loaded, performing substitutions.")
-            started_threads = False
+            threads_finished = False
             starttime = Date.Now
 
             records_processed = 0
@@ -339,34 +339,34 @@ Public Class FindDuplicates
                 Dim m3 As New Metaphone3
                 m3.SetEncodeVowels(False)
                 m3.SetEncodeExact(True)
-                Dim ch5 = New process_first_pass_delegate(AddressOf process_first_pass)
-                Dim result5 = ch5.BeginInvoke(srcarr, trigrams, current_thread, DupChecker.vl_connection.number_of_threads, vl_columns_copy, m3, Nothing, Nothing)
+                Dim pass1_caller = New process_first_pass_delegate(AddressOf process_first_pass)
+                Dim pass1_result = pass1_caller.BeginInvoke(srcarr, trigrams, current_thread, DupChecker.vl_connection.number_of_threads, vl_columns_copy, m3, Nothing, Nothing)
 
                 current_thread_from += pct_divisor + 1
                 Dim my_thread As New mythreads
-                my_thread.myIasyncresult = result5
-                my_thread.caller = ch5
+                my_thread.myIasyncresult = pass1_result
+                my_thread.caller = pass1_caller
                 my_thread.closedByMe = False
                 thread_list.Add(my_thread)
 
             Next
-            started_threads = False
+            threads_finished = False
             starttime = Date.Now
             current_thread_from = 0
             ' This polls until every async result is complete. closedByMe makes sure each wait
             ' handle is closed only once, and max_threads counts the threads still running for the
             ' progress text.
-            While Not started_threads
+            While Not threads_finished
                 ' Workers cannot see the BackgroundWorker, so the pending cancel is copied into
                 ' cancel_threads, which each worker checks once per record.
                 If Me.BackgroundWorker1.CancellationPending Then
                     cancel_threads = True
                 End If
                 System.Threading.Thread.Sleep(30)
-                started_threads = True
+                threads_finished = True
 
                 For Each r As mythreads In thread_list
-                    If Not r.myIasyncresult.IsCompleted Then started_threads = False
+                    If Not r.myIasyncresult.IsCompleted Then threads_finished = False
                     If r.myIasyncresult.IsCompleted And Not r.closedByMe Then
                         ' EndInvoke hands on what the thread threw, failing the run.
                         DirectCast(r.caller, process_first_pass_delegate).EndInvoke(srcarr, trigrams, r.myIasyncresult)
@@ -388,7 +388,7 @@ Public Class FindDuplicates
                         Exit Sub
                     End If
                 End If
-                If started_threads Then
+                If threads_finished Then
                     Exit While
                 End If
             End While
@@ -411,7 +411,7 @@ Public Class FindDuplicates
                     ''''''''''''
                     Dim trigrams_new(srcarr.GetUpperBound(0))() As String
                     Dim srcarr_new(srcarr.GetUpperBound(0), srcarr.GetUpperBound(1)) As String
-                    Dim time_stamp_new(srcarr.GetUpperBound(0), srcarr.GetUpperBound(1)) As String
+                    Dim srcarr_orig_new(srcarr.GetUpperBound(0), srcarr.GetUpperBound(1)) As String
                     Dim tsi As Integer
                     ' srcarr, srcarr_orig and trigrams are reordered with the same index map. Row
                     ' i must stay the same record in all three, because pass 3 and the output read
@@ -426,7 +426,7 @@ Public Class FindDuplicates
 
                         For z As Integer = 0 To srcarr.GetUpperBound(1)
                             srcarr_new(i, z) = srcarr(tsi, z)
-                            time_stamp_new(i, z) = srcarr_orig(tsi, z)
+                            srcarr_orig_new(i, z) = srcarr_orig(tsi, z)
 
                         Next
                     Next
@@ -435,7 +435,7 @@ Public Class FindDuplicates
                     Array.Copy(srcarr_new, srcarr, srcarr_new.Length)
 
                     Array.Copy(trigrams_new, trigrams, trigrams_new.Length)
-                    Array.Copy(time_stamp_new, srcarr_orig, time_stamp_new.Length)
+                    Array.Copy(srcarr_orig_new, srcarr_orig, srcarr_orig_new.Length)
                     Exit For
                 End If
             Next
@@ -444,36 +444,36 @@ Public Class FindDuplicates
             max_threads = DupChecker.vl_connection.number_of_threads
 
             Me.BackgroundWorker1.ReportProgress(srcarr.GetUpperBound(0), "Starting Second Pass")
-            started_threads = False
+            threads_finished = False
             starttime = Date.Now
             records_processed = 0
             progabs = 0
             ' Pass 2 uses the same row striping as pass 1 and fills trigram_rec from the trigram
             ' lists.
             For current_thread = 1 To DupChecker.vl_connection.number_of_threads
-                Dim ch6 = New process_second_pass_delegate(AddressOf process_second_pass)
-                Dim result6 = ch6.BeginInvoke(trigram_rec, total_trigrams, trigrams, srcarr, current_thread, DupChecker.vl_connection.number_of_threads, Nothing, Nothing)
+                Dim pass2_caller = New process_second_pass_delegate(AddressOf process_second_pass)
+                Dim pass2_result = pass2_caller.BeginInvoke(trigram_rec, total_trigrams, trigrams, srcarr, current_thread, DupChecker.vl_connection.number_of_threads, Nothing, Nothing)
                 current_thread_from += pct_divisor + 1
 
                 Dim mt As New mythreads
-                mt.myIasyncresult = result6
-                mt.caller = ch6
+                mt.myIasyncresult = pass2_result
+                mt.caller = pass2_caller
                 mt.closedByMe = False
                 thread_list.Add(mt)
             Next
-            started_threads = False
+            threads_finished = False
             starttime = Date.Now
             current_thread_from = 0
 
-            While Not started_threads
+            While Not threads_finished
                 If Me.BackgroundWorker1.CancellationPending Then
                     cancel_threads = True
                 End If
                 System.Threading.Thread.Sleep(40)
-                started_threads = True
+                threads_finished = True
 
                 For Each r As mythreads In thread_list
-                    If Not r.myIasyncresult.IsCompleted Then started_threads = False
+                    If Not r.myIasyncresult.IsCompleted Then threads_finished = False
                     If r.myIasyncresult.IsCompleted AndAlso Not r.closedByMe Then
                         DirectCast(r.caller, process_second_pass_delegate).EndInvoke(trigram_rec, total_trigrams, r.myIasyncresult)
                         Try
@@ -493,7 +493,7 @@ Public Class FindDuplicates
                         Exit Sub
                     End If
                 End If
-                If started_threads Then
+                If threads_finished Then
                     Exit While
                 End If
             End While
@@ -513,7 +513,7 @@ Public Class FindDuplicates
             ''''''''''''''
             current_thread = 0
             current_thread_from = 0
-            started_threads = False
+            threads_finished = False
             max_threads = DupChecker.vl_connection.number_of_threads
             progabs = 0
             Dim reportingpct As Integer = 10
@@ -527,28 +527,28 @@ Public Class FindDuplicates
                 Else
                     current_thread_to = srcarr.GetUpperBound(0)
                 End If
-                Dim ch2 = New process_chunk_handler(AddressOf process_chunk)
-                Dim result2 = ch2.BeginInvoke(srcarr, vl_columns_copy, current_thread, DupChecker.vl_connection.number_of_threads, trigrams, trigram_rec, total_trigrams, DupChecker.vl_connection.trigram, Nothing, Nothing)
+                Dim pass3_caller = New process_chunk_handler(AddressOf process_chunk)
+                Dim pass3_result = pass3_caller.BeginInvoke(srcarr, vl_columns_copy, current_thread, DupChecker.vl_connection.number_of_threads, trigrams, trigram_rec, total_trigrams, DupChecker.vl_connection.trigram, Nothing, Nothing)
 
                 current_thread_from += pct_divisor + 1
                 Dim mt As New mythreads
-                mt.myIasyncresult = result2
-                mt.caller = ch2
+                mt.myIasyncresult = pass3_result
+                mt.caller = pass3_caller
                 mt.closedByMe = False
                 thread_list.Add(mt)
             Next
-            started_threads = False
+            threads_finished = False
             starttime = Date.Now
             current_thread_from = 0
-            While Not started_threads
+            While Not threads_finished
                 If Me.BackgroundWorker1.CancellationPending Then
                     cancel_threads = True
                 End If
 
                 System.Threading.Thread.Sleep(30)
-                started_threads = True
+                threads_finished = True
                 For Each r As mythreads In thread_list
-                    If Not r.myIasyncresult.IsCompleted Then started_threads = False
+                    If Not r.myIasyncresult.IsCompleted Then threads_finished = False
                     If r.myIasyncresult.IsCompleted AndAlso Not r.closedByMe Then
                         DirectCast(r.caller, process_chunk_handler).EndInvoke(r.myIasyncresult)
                         Try
@@ -586,7 +586,7 @@ Public Class FindDuplicates
                         vbCrLf & "Estimated arrival: " & DateAdd(DateInterval.Minute, minutes_elapsing, Date.Now).ToString)
 
                 End If
-                If started_threads Then
+                If threads_finished Then
                     Exit While
                 End If
             End While
@@ -604,7 +604,7 @@ Public Class FindDuplicates
             trigram_rec = Nothing
             trigrams = Nothing
             util.ReleaseMemory()
-            Dim oldranchval As String = ""
+            Dim resval As String = ""
             Dim cnt As Integer = 0
             Dim delimiter_count As Integer = 0
             Dim groupcount As Integer = 0
@@ -637,11 +637,11 @@ Public Class FindDuplicates
                 write_a_line_to_output("", ffwriter, excel, rcd_rcnt)
 
             End If
-            oldranchval = "Group#"
-            oldranchval = add_to_resval(oldranchval, "Approximation")
+            resval = "Group#"
+            resval = add_to_resval(resval, "Approximation")
             If DupChecker.vl_displayed_columns.Count > 0 Then
                 For Each v As columns In DupChecker.vl_displayed_columns
-                    oldranchval = add_to_resval(oldranchval, v.col_name)
+                    resval = add_to_resval(resval, v.col_name)
                     If DupChecker.vl_columns.Any(Function(x) x.col_number = v.col_number) Then
                         ' The offset is 2 because Group# and Approximation fill Excel columns 1
                         ' and 2. The first data column (itr = 1) lands in column 3.
@@ -653,14 +653,14 @@ Public Class FindDuplicates
                 ' With no displayed columns chosen, every column is written, and its name comes
                 ' from header row 0.
                 For i As Integer = 0 To srcarr_orig.GetUpperBound(1)
-                    oldranchval = add_to_resval(oldranchval, srcarr_orig(0, i))
+                    resval = add_to_resval(resval, srcarr_orig(0, i))
                     If DupChecker.vl_columns.Any(Function(p) p.col_number = i) Then
                         color_columns.Add(itr + 2)
                     End If
                     itr += 1
                 Next
             End If
-            write_a_line_to_output(oldranchval, ffwriter, excel, rcd_rcnt)
+            write_a_line_to_output(resval, ffwriter, excel, rcd_rcnt)
             Dim is_group_max As Boolean = True
             Dim record_delimiter As Integer = 0
             If output_list.Count > 0 Then
@@ -688,7 +688,7 @@ Public Class FindDuplicates
                                     Exit For
                                 End If
                             Next
-                            If is_group_max Then GoTo woop
+                            If is_group_max Then GoTo next_group
                         End If
                         record_delimiter += 1
 
@@ -702,20 +702,20 @@ Public Class FindDuplicates
                         End If
 
 
-                        oldranchval = ""
-                        oldranchval = add_to_resval(oldranchval, groupcount.ToString)
-                        oldranchval = add_to_resval(oldranchval, r.approximation.ToString)
+                        resval = ""
+                        resval = add_to_resval(resval, groupcount.ToString)
+                        resval = add_to_resval(resval, r.approximation.ToString)
 
                         If DupChecker.vl_displayed_columns.Count > 0 Then
                             For Each v As columns In DupChecker.vl_displayed_columns
-                                oldranchval = add_to_resval(oldranchval, srcarr_orig(r.record, v.col_number))
+                                resval = add_to_resval(resval, srcarr_orig(r.record, v.col_number))
                             Next
                         Else
                             For i As Integer = 0 To srcarr_orig.GetUpperBound(1)
                                 If Not String.IsNullOrEmpty(srcarr_orig(r.record, i)) Then
-                                    oldranchval = add_to_resval(oldranchval, srcarr_orig(r.record, i))
+                                    resval = add_to_resval(resval, srcarr_orig(r.record, i))
                                 Else
-                                    oldranchval = add_to_resval(oldranchval, " ")
+                                    resval = add_to_resval(resval, " ")
                                 End If
 
                             Next
@@ -723,7 +723,7 @@ Public Class FindDuplicates
 
 
                         delimiter_count += 1
-                        write_a_line_to_output(oldranchval, ffwriter, excel, rcd_rcnt)
+                        write_a_line_to_output(resval, ffwriter, excel, rcd_rcnt)
 
 
                         results_shown += 1
@@ -739,7 +739,7 @@ Public Class FindDuplicates
                         End If
                     Next
                     write_a_line_to_output("", ffwriter, excel, rcd_rcnt)
-woop:
+next_group:
                     cnt += 1
                     ' cnt counts skipped groups too, so it stays aligned with record_delimiter
                     ' above.
@@ -759,8 +759,6 @@ end_display:
                                            "Open in notepad?", _
                                            MessageBoxButtons.YesNo))
                 If result = DialogResult.Yes Then
-                    Dim p1 As Process = New Process
-                    p1.StartInfo.FileName = "Notepad.exe"
                     Process.Start("Notepad.exe", DupChecker.vl_connection.output_file_name)
 
                 End If
