@@ -374,10 +374,8 @@ Partial Public Class DupChecker
             Dim synonyms As New synonyms
 
             Dim source_element_count As Integer = src.Rows.Count
-            Dim pass1cstring As String = ""
-            Dim pass1c As Integer = 0
-            Dim pass1p As Decimal = 0
-            Dim pass1s As String = ""
+            Dim search_text As String = ""
+            Dim trigram_text As String = ""
             ' we remove here all filter_only columns with an empty filter value
             For Each c As columns In vl_columns.Where(Function(t) t.filter_only And String.IsNullOrEmpty(t.filter_value))
                 cols_to_remove.Add(c)
@@ -479,15 +477,15 @@ Partial Public Class DupChecker
 
                     ' Process trigram
                     If vl_connection.trigram Then
-                        pass1s = ""
+                        trigram_text = ""
                         For Each c As columns In tgcols.Where(Function(t) Not t.filter_only And Not t.match_only)
-                            pass1s &= r.ItemArray(c.col_number).ToString
+                            trigram_text &= r.ItemArray(c.col_number).ToString
                         Next
                         If vl_connection.trigram Then
                             ' Quotes are stripped, then the concatenated columns that are neither
                             ' filter_only nor match_only (as on the search side below) are split
                             ' into trigrams of length 3.
-                            r(trigGUID) = fuzzysearch.trigram(Replace(pass1s, "'", ""), 3)
+                            r(trigGUID) = fuzzysearch.trigram(Replace(trigram_text, "'", ""), 3)
                         End If
                     End If
                     ctr += 1
@@ -506,14 +504,14 @@ Partial Public Class DupChecker
                 Next
             End If
 
-            pass1s = ""
+            trigram_text = ""
             For Each c As columns In tgcols.Where(Function(t) Not t.filter_only And Not t.match_only)
                 ' Search values go through the same normalisation as the rows, so both sides
                 ' compare like for like.
                 c.search_value = fs.fix_value(c.search_value, c, vl_connection.trigram, m3global)
-                pass1s &= c.search_value
+                trigram_text &= c.search_value
             Next
-            pass1cstring = pass1s
+            search_text = trigram_text
 
             Dim dv As New DataView(src)
             Dim pattern As New List(Of String)
@@ -530,7 +528,7 @@ Partial Public Class DupChecker
             Next
 
             If vl_connection.trigram Then
-                pattern = fuzzysearch.trigram(Replace(pass1cstring, "'", ""), 3)
+                pattern = fuzzysearch.trigram(Replace(search_text, "'", ""), 3)
             End If
 
             Dim res As New List(Of reporting_rec)

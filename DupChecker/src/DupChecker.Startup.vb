@@ -46,12 +46,7 @@ Partial Public Class DupChecker
         Dim strError As String
         CMBworkbook.Items.Clear()
         colsheetnames = New List(Of String)
-        Dim ds As String = filename
-        Dim dr As ToolStripProgressBar = ToolStripProgressBar1
-        ' The progress bar goes through a local and is copied back afterwards, so the field ends
-        ' up holding whatever the call leaves in the local.
-        seltevan_excel.return_excel_workbooks_background(ds, colsheetnames, dr)
-        ToolStripProgressBar1 = dr
+        seltevan_excel.return_excel_workbooks_background(filename, colsheetnames, ToolStripProgressBar1)
         If colsheetnames IsNot Nothing Then
             ' When the first entry is the error marker, every entry is shown as one message and
             ' the list is cleared, leaving the combo empty and disabled.
@@ -85,9 +80,9 @@ Partial Public Class DupChecker
         Dim coldatasources As List(Of String)
         CMBdsn.Items.Clear()
         coldatasources = seltevan_odbc.GetUserSystemDSN()
-        For Each strWorkSheetname As String In coldatasources
-            CMBdsn.Items.Add(strWorkSheetname)
-            If strWorkSheetname.Trim = dsn.Trim Then CMBdsn.SelectedIndex = (CMBdsn.Items.Count - 1)
+        For Each dsn_name As String In coldatasources
+            CMBdsn.Items.Add(dsn_name)
+            If dsn_name.Trim = dsn.Trim Then CMBdsn.SelectedIndex = (CMBdsn.Items.Count - 1)
         Next
         If CMBdsn.Items.Count > 0 Then
             If CMBdsn.SelectedIndex < 0 Then CMBdsn.Text = "Select dsn name"
@@ -101,23 +96,18 @@ Partial Public Class DupChecker
         CMBdatabasenames.Items.Clear()
         Dim dbnames As DataTable
         dbnames = New DataTable
-        Dim dr As exisf040
-        dr = vl_connection
-        Dim ds As ToolStripProgressBar
-        ds = ToolStripProgressBar1
-        seltevan_odbc.background_return_sql_server_database_names(dr, ds, dbnames)
-        ToolStripProgressBar1 = ds
+        seltevan_odbc.background_return_sql_server_database_names(vl_connection, ToolStripProgressBar1, dbnames)
         Dim coldatabases As List(Of String)
         coldatabases = New List(Of String)
         For Each drrow As DataRow In dbnames.Rows
             ' The returned table must have a "name" column.
             coldatabases.Add(drrow.Item("name").ToString)
         Next
-        For Each strWorkSheetname As String In coldatabases
-            CMBdatabasenames.Items.Add(strWorkSheetname)
+        For Each database_name As String In coldatabases
+            CMBdatabasenames.Items.Add(database_name)
             ' The selection follows the database in the connection settings and compares trimmed
             ' list names with that value untrimmed.
-            If strWorkSheetname.Trim = vl_connection.database Then CMBdatabasenames.SelectedIndex = (CMBdatabasenames.Items.Count - 1)
+            If database_name.Trim = vl_connection.database Then CMBdatabasenames.SelectedIndex = (CMBdatabasenames.Items.Count - 1)
         Next
         ' A single listed database is always selected, overriding any match above.
         If coldatabases.Count = 1 Then
@@ -162,23 +152,23 @@ Partial Public Class DupChecker
         Me.GBfour.Visible = False
         Dim registry As New registry
 
-        Dim buckets As String
+        Dim columns_xml As String
         ' The default "0" marks a missing registry value, so a stored value of exactly "0" is
         ' treated as absent and the current column list is kept.
-        buckets = registry.read_registry_value(CNSTregistryhive, "_columns", "0", False)
-        If buckets <> "0" Then
-            Dim sss As New System.IO.StringReader(buckets)
-            Dim s As New XmlSerializer(GetType(List(Of columns)))
-            vl_columns = DirectCast(s.Deserialize(sss), List(Of columns))
+        columns_xml = registry.read_registry_value(CNSTregistryhive, "_columns", "0", False)
+        If columns_xml <> "0" Then
+            Dim reader As New System.IO.StringReader(columns_xml)
+            Dim serializer As New XmlSerializer(GetType(List(Of columns)))
+            vl_columns = DirectCast(serializer.Deserialize(reader), List(Of columns))
         End If
-        buckets = registry.read_registry_value(CNSTregistryhive, "_disp_columns", "0", False)
-        If buckets <> "0" Then
-            Dim sss As New System.IO.StringReader(buckets)
-            Dim s As New XmlSerializer(GetType(List(Of columns)))
-            vl_displayed_columns = DirectCast(s.Deserialize(sss), List(Of columns))
+        columns_xml = registry.read_registry_value(CNSTregistryhive, "_disp_columns", "0", False)
+        If columns_xml <> "0" Then
+            Dim reader As New System.IO.StringReader(columns_xml)
+            Dim serializer As New XmlSerializer(GetType(List(Of columns)))
+            vl_displayed_columns = DirectCast(serializer.Deserialize(reader), List(Of columns))
         End If
-        Dim bucket As String
-        bucket = registry.read_registry_value(CNSTregistryhive, "_connection", "0", False)
+        Dim connection_xml As String
+        connection_xml = registry.read_registry_value(CNSTregistryhive, "_connection", "0", False)
         ' These defaults apply only when no saved connection exists, because a stored
         ' "_connection" value below replaces vl_connection as a whole.
         If String.IsNullOrEmpty(vl_connection.file_name) Then
@@ -186,10 +176,10 @@ Partial Public Class DupChecker
             vl_connection.worksheet = ""
             vl_connection.skip_first_record = True
         End If
-        If bucket <> "0" Then
-            Dim sssx As New System.IO.StringReader(bucket)
-            Dim sx As New XmlSerializer(GetType(exisf040))
-            vl_connection = DirectCast(sx.Deserialize(sssx), exisf040)
+        If connection_xml <> "0" Then
+            Dim reader As New System.IO.StringReader(connection_xml)
+            Dim serializer As New XmlSerializer(GetType(exisf040))
+            vl_connection = DirectCast(serializer.Deserialize(reader), exisf040)
             ' Only these type codes restore source controls; "B", "D", "Q" and "R" are accepted
             ' but leave every source radio button unchecked.
             Select Case vl_connection.type

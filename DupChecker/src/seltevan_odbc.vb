@@ -20,7 +20,7 @@ Public Class seltevan_odbc
 
     Private Declare Function SQLAllocEnv Lib "ODBC32.DLL" (ByRef env As IntPtr) As Int16
 
-    Public Shared Sub brirera_test()
+    Public Shared Sub pervasive_dsn_test()
         Dim Result As Int16
         Dim DSN As String
         Dim Desc As String
