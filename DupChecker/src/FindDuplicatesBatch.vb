@@ -56,16 +56,15 @@ Public Class FindDuplicatesBatch
 
 
 
-        ' Only the first character of the stored delimiter is compared. Any other delimiter leaves
-        ' Tab checked and shows the value in the Other box.
-        Select Case CType(DupChecker.vl_connection.batch_output_delimiter, Char)
+        ' Any other delimiter leaves Tab checked and shows the value in the Other box.
+        Select Case DupChecker.vl_connection.batch_output_delimiter
             Case ControlChars.Tab
                 RBtab.Checked = True
             Case ","c
                 RBcomma.Checked = True
             Case " "c
                 RBspace.Checked = True
-            Case Chr(59)
+            Case ";"c
                 RBsemicolon.Checked = True
             Case Else
                 RBtab.Checked = True
@@ -75,7 +74,7 @@ Public Class FindDuplicatesBatch
         TBother.Text = DupChecker.vl_connection.batch_output_delimiter
 
 
-        If DupChecker.vl_connection.batch_output_text_qualifier = Nothing Then DupChecker.vl_connection.batch_output_text_qualifier = Chr(34)
+        If DupChecker.vl_connection.batch_output_text_qualifier = Nothing Then DupChecker.vl_connection.batch_output_text_qualifier = """"c
 
         ' A missing or non-positive thread count becomes 2.
         If DupChecker.vl_connection.batch_number_of_threads = Nothing Then DupChecker.vl_connection.batch_number_of_threads = 2
@@ -115,7 +114,7 @@ Public Class FindDuplicatesBatch
     End Sub
 
     Private Sub RBsemicolon_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBsemicolon.CheckedChanged
-        If Not initial_load Then DupChecker.vl_connection.batch_output_delimiter = Chr(59)
+        If Not initial_load Then DupChecker.vl_connection.batch_output_delimiter = ";"c
     End Sub
 
     Private Sub RBspace_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBspace.CheckedChanged
@@ -161,11 +160,11 @@ Public Class FindDuplicatesBatch
     ''' The "00" mask allows at most two digits. Empty or non-numeric text stores 2.
     ''' </summary>
     Private Sub TBthreads_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBthreads.TextChanged
-        Dim sra As MaskedTextBox = CType(sender, MaskedTextBox)
+        Dim txb As MaskedTextBox = CType(sender, MaskedTextBox)
         If initial_load Then Exit Sub
-        If IsNumeric(sra.Text) Then
+        If IsNumeric(txb.Text) Then
 
-            DupChecker.vl_connection.batch_number_of_threads = CInt(sra.Text)
+            DupChecker.vl_connection.batch_number_of_threads = CInt(txb.Text)
         Else
             DupChecker.vl_connection.batch_number_of_threads = 2
         End If
@@ -213,7 +212,7 @@ Public Class FindDuplicatesBatch
 
         Dim fuzzy As New fuzzysearch
 
-        For Each sra As DataRow In src.Rows
+        For Each row As DataRow In src.Rows
 
             If i = j - 1 Then
                 output = ""
@@ -221,17 +220,17 @@ Public Class FindDuplicatesBatch
                 ' The lock is on a shared Type object, so fix_row and the trigram step never run
                 ' at the same time in two threads, even when each thread has its own table.
                 SyncLock (GetType(process_chunk_handler_one))
-                    fuzzy.fix_row(sra, vl_columns_copy, trigram, m3)
+                    fuzzy.fix_row(row, vl_columns_copy, trigram, m3)
 
                     ' When trigrams are on, src must already hold a column named trigGUID. That
                     ' column receives the trigram list built from all copied column values joined
                     ' together, with apostrophes removed.
                     If DupChecker.vl_connection.trigram Then
                         For Each vl_col As columns In vl_columns_copy
-                            output = output & sra.ItemArray(vl_col.col_number).ToString
+                            output = output & row.ItemArray(vl_col.col_number).ToString
                         Next
                         trigramlist = fuzzysearch.trigram(Replace(output, "'", ""), 3)
-                        sra(trigGUID) = trigramlist
+                        row(trigGUID) = trigramlist
                     End If
 
                 End SyncLock

@@ -46,12 +46,12 @@ Public Class seltevan_excel
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
-            Dim trueval As Object
-            trueval = True
-            Dim falseval As Object
-            falseval = True
+            Dim read_only As Object
+            read_only = True
+            Dim ignore_read_only_recommended As Object
+            ignore_read_only_recommended = True
 
-            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=trueval, IgnoreReadOnlyRecommended:=falseval)
+            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=read_only, IgnoreReadOnlyRecommended:=ignore_read_only_recommended)
             Dim y As Integer = x_wb.Worksheets.Count
             For x As Integer = 1 To y
                 workbooks.Add(CType(x_wb.Worksheets(x), excel.Worksheet).Name)
@@ -213,15 +213,15 @@ Public Class seltevan_excel
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
-            Dim trueval As Object
-            trueval = True
-            Dim falseval As Object
-            falseval = True
+            Dim read_only As Object
+            read_only = True
+            Dim ignore_read_only_recommended As Object
+            ignore_read_only_recommended = True
 
             Dim x_rng As excel.Range
             Dim x_ar As excel.Range
             Dim total_below As Integer = 200000
-            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=trueval, IgnoreReadOnlyRecommended:=falseval)
+            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=read_only, IgnoreReadOnlyRecommended:=ignore_read_only_recommended)
             Dim total_rows As Integer = CType(x_wb.Worksheets.Item(workbook), excel.Worksheet).UsedRange.Rows.Count
             If total_rows < total_below Then
                 total_below = total_rows
@@ -397,10 +397,10 @@ here:
             xl.ScreenUpdating = False
             Dim x_wb As excel.Workbook
 
-            Dim trueval As Object
-            trueval = True
-            Dim falseval As Object
-            falseval = True
+            Dim read_only As Object
+            read_only = True
+            Dim ignore_read_only_recommended As Object
+            ignore_read_only_recommended = True
 
             Dim x_rng As excel.Range
             Dim x_ar As excel.Range
@@ -408,7 +408,7 @@ here:
             Dim hdr As Integer = 0
             Dim columns_created As Boolean = False
             If hdrhastitles Then hdr = 1
-            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=trueval, IgnoreReadOnlyRecommended:=falseval)
+            x_wb = xl.Workbooks.Open(excel_filename, ReadOnly:=read_only, IgnoreReadOnlyRecommended:=ignore_read_only_recommended)
             Dim total_rows As Integer = CType(x_wb.Worksheets.Item(workbook), excel.Worksheet).UsedRange.Rows.Count
             ' Sized up front to the rows a row limit lets through, plus row 0 for the column numbers
             ' when the sheet has no titles. Only the column dimension can grow later.
