@@ -632,7 +632,7 @@ Partial Public Class DupChecker
         End Select
         p.Text = pf.Text
 
-        data_table_to_seltevan.ar(vl_connection, ToolStripProgressBar1, my_dt, 20, 2, True)
+        data_table_to_seltevan.background_get_data(vl_connection, ToolStripProgressBar1, my_dt, 20, 2, True)
         ToolStripProgressBar1.Value = 0
         dg.DataSource = my_dt
         Dim bs As New BindingSource

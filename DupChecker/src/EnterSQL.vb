@@ -75,7 +75,7 @@ Public Class EnterSQL
             Case "E"c
                 info_label.Text = "EXCEL"
         End Select
-        data_table_to_seltevan.ar(DupChecker.vl_connection, ToolStripProgressBar1, dt, 20, 2, True)
+        data_table_to_seltevan.background_get_data(DupChecker.vl_connection, ToolStripProgressBar1, dt, 20, 2, True)
         ToolStripProgressBar1.Value = 0
         dataGridView1.DataSource = dt
         dataGridView1.ReadOnly = True

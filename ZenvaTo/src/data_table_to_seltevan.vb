@@ -57,7 +57,7 @@ Public Class data_table_to_seltevan
     ''' Runs get_data on a pool thread while the calling thread moves the bar, and hands its table
     ''' back in dt.
     ''' </summary>
-    Public Shared Sub ar(ByVal seltevan_con As exisf040, ByRef TSP As ToolStripProgressBar, ByRef dt As DataTable, ByVal number_of_records As Integer, _
+    Public Shared Sub background_get_data(ByVal seltevan_con As exisf040, ByRef TSP As ToolStripProgressBar, ByRef dt As DataTable, ByVal number_of_records As Integer, _
                 ByVal step_number As Integer, ByVal testonly As Boolean)
         Dim d As New get_data_background(AddressOf get_data)
         Dim Callink As IAsyncResult = d.BeginInvoke(seltevan_con, number_of_records, step_number, testonly, Nothing, Nothing)

@@ -1,5 +1,4 @@
 Imports System.Data.Odbc
-Imports snd
 
 Public Class seltevan_odbc
 
@@ -16,7 +15,7 @@ Public Class seltevan_odbc
   Const SQL_SUCCESS As Integer = 0
   Const SQL_FETCH_NEXT As Integer = 1
 
-  Public Shared Sub brirera_test()
+  Public Shared Sub pervasive_dsn_test()
     Dim henv As Int32
     Dim szDSN As String
     Dim cbDSN As Int16
