@@ -94,7 +94,7 @@ Public Class acl
                     Exit Do
                 End If
                 tmp = util.remove_consecutive_blanks(tmp)
-                Dim als = util.mySplit(tmp, " ", Chr(34), True)
+                Dim als = util.mySplit(tmp, " ", """", True)
                 ' This is an exact, case-sensitive match on the trimmed second field, and
                 ' tablename is compared as given.
                 If als(1).Trim = tablename Then
@@ -141,7 +141,7 @@ Public Class acl
 
 
             If tmp.Contains("FORMAT") And tmp.Substring(0, 1) = "^" Then
-                Dim als = util.mySplit(tmp, " ", Chr(34), True)
+                Dim als = util.mySplit(tmp, " ", """", True)
                 If als.Count > 4 Then
                     Dim new_in_name As New acl_class
                     ' The third field is taken as the table name and the fifth as the file name.

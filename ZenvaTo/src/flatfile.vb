@@ -68,17 +68,17 @@ Public Class flatfile
         Dim lnedata As String
         Dim str As New StreamReader(filename)
         Dim intLineNumberToStartReading As Integer = getIntegerFirstLineOfFF(firstLineOfflatFileStartsAt)
-        Dim ko As Integer
+        Dim counted_lines As Integer
         Dim linedatadata() As String
-        Dim ils As New List(Of List(Of String))
-        Dim apc As Integer = 0
+        Dim rows As New List(Of List(Of String))
+        Dim line_number As Integer = 0
         Dim numbercolumns As Integer = 0
         Dim cFieldnames As List(Of String) = Nothing
         Try
             While str.EndOfStream = False
                 lnedata = str.ReadLine
-                apc = apc + 1
-                If apc >= intLineNumberToStartReading Then
+                line_number = line_number + 1
+                If line_number >= intLineNumberToStartReading Then
                     ' As in filecheck_ok, no qualifier (Nothing) or a space means a plain Split.
                     If textqualifier <> Nothing AndAlso textqualifier <> " "c Then
                         linedatadata = util.mySplit(lnedata, delimiter, textqualifier, True)
@@ -87,13 +87,13 @@ Public Class flatfile
                     End If
                     ' The start line fixes the column count. Later lines with another count are
                     ' dropped and do not count toward records.
-                    If apc = intLineNumberToStartReading Then
+                    If line_number = intLineNumberToStartReading Then
                         numbercolumns = linedatadata.Count
                     End If
 
                     If linedatadata.Count() = numbercolumns Then
-                        ko = ko + 1
-                        If ko = 1 Then
+                        counted_lines = counted_lines + 1
+                        If counted_lines = 1 Then
                             Dim cl As New List(Of String)
                             For j As Integer = 0 To UBound(linedatadata)
                                 If hdrhastitles = True Then
@@ -109,12 +109,12 @@ Public Class flatfile
                                 cFieldnames = cl
                             End If
 
-                            ils.Add(cl)
+                            rows.Add(cl)
                         End If
 
                         ' Without titles, the first line is used twice: once for the numbered name
                         ' row and once as a data row.
-                        If (hdrhastitles = True And ko > 1) Or (hdrhastitles = False And ko >= 1) Then
+                        If (hdrhastitles = True And counted_lines > 1) Or (hdrhastitles = False And counted_lines >= 1) Then
 
                             For g As Integer = 0 To linedatadata.Count - 1
                                 If String.IsNullOrEmpty(linedatadata(g)) = False Then
@@ -125,18 +125,18 @@ Public Class flatfile
 
                             Next
                             If hdrhastitles = True Then
-                                ' Data lines that repeat the title row are dropped. ko has already
-                                ' been incremented, so each repeat still counts toward records.
+                                ' Data lines that repeat the title row are dropped. counted_lines has
+                                ' already been incremented, so each repeat still counts toward records.
                                 If CompareStrings(cFieldnames, linedatadata) = True Then
                                     Continue While
                                 End If
                             End If
-                            ils.Add(linedatadata.ToList)
+                            rows.Add(linedatadata.ToList)
                         End If
                         ' records = 0 means no limit. The row that passes the limit is added
                         ' before the exit. With titles, records = 5 keeps 5 data rows. Without
                         ' titles it keeps 6 data rows below the numbered row.
-                        If records <> 0 And ko > records Then
+                        If records <> 0 And counted_lines > records Then
                             Exit While
                         End If
                         linedatadata = Nothing
@@ -145,7 +145,7 @@ Public Class flatfile
 
                         ' Forces a collection every 10000 counted lines to limit memory growth on
                         ' large files.
-                        If ko Mod 10000 = 0 Then
+                        If counted_lines Mod 10000 = 0 Then
                             GC.Collect()
                             GC.WaitForPendingFinalizers()
                         End If
@@ -156,10 +156,10 @@ Public Class flatfile
 
             str.Close()
 
-            Dim aray As String(,) = util.listToArray(ils)
+            Dim aray As String(,) = util.listToArray(rows)
 
-            ils.Clear()
-            ils = Nothing
+            rows.Clear()
+            rows = Nothing
             Return aray
         Catch ex As Exception
             str.Close()
@@ -260,9 +260,9 @@ Public Class flatfile
             str.Close()
             Dim dbterror As New DataTable("ERROR")
             dbterror.Columns.Add("ERROR")
-            Dim ckl As New List(Of String)
-            ckl.Add("ERROR: " + ex.Message)
-            dbterror.Rows.Add(ckl.ToArray)
+            Dim error_values As New List(Of String)
+            error_values.Add("ERROR: " + ex.Message)
+            dbterror.Rows.Add(error_values.ToArray)
             Return dbterror
         End Try
         Return dbt
@@ -275,16 +275,16 @@ Public Class flatfile
     Public Shared Function return_xml_data_array(ByVal filename As String, ByVal numberofrows As Integer) As String(,)
         If File.Exists(filename) Then
             Dim s As New StreamReader(filename)
-            Dim z_sxml As String = s.ReadToEnd
+            Dim content As String = s.ReadToEnd
             s.Close()
-            Dim tstringj As New StringReader(z_sxml)
+            Dim content_reader As New StringReader(content)
 
 
             Dim data As New List(Of List(Of String))
             Dim dt As DataTable = New DataTable
             Try
                 Dim ds = New DataSet
-                Dim xtr As New Xml.XmlTextReader(tstringj)
+                Dim xtr As New Xml.XmlTextReader(content_reader)
                 xtr.WhitespaceHandling = Xml.WhitespaceHandling.Significant
                 ' With no resolver, external DTDs and entities are not fetched while parsing.
                 xtr.XmlResolver = Nothing
@@ -296,22 +296,22 @@ Public Class flatfile
                 Try
                     Dim doc As New System.Xml.XmlDocument
                     doc.XmlResolver = Nothing
-                    doc.LoadXml(z_sxml)
+                    doc.LoadXml(content)
                     Dim a_int As Integer = 0
                     ' In the fallback, each child of the root is a row and its child elements are
                     ' the fields. Column names come from the first row only. A later row with more
                     ' fields throws, and that is reported as an error.
                     For Each _rown As Xml.XmlNode In doc.DocumentElement.ChildNodes
                         If a_int = 0 Then
-                            For Each gentnow As Xml.XmlNode In _rown
-                                dt.Columns.Add(gentnow.Name)
+                            For Each field As Xml.XmlNode In _rown
+                                dt.Columns.Add(field.Name)
                             Next
                         End If
-                        Dim s_ck As New List(Of String)
-                        For Each gentnow As Xml.XmlNode In _rown
-                            s_ck.Add(gentnow.InnerText)
+                        Dim field_values As New List(Of String)
+                        For Each field As Xml.XmlNode In _rown
+                            field_values.Add(field.InnerText)
                         Next
-                        dt.Rows.Add(s_ck.ToArray)
+                        dt.Rows.Add(field_values.ToArray)
                         a_int = a_int + 1
                     Next
                 Catch ex2 As Exception
@@ -333,18 +333,18 @@ Public Class flatfile
                     ' has fewer, so no row stays Nothing.
                     ReDim arr2(Math.Min(numberofrows, dt.Rows.Count), dt.Columns.Count)
                 End If
-                Dim ssr As Integer = 0
+                Dim col_index As Integer = 0
                 For Each col As DataColumn In dt.Columns
-                    arr2(0, ssr) = col.ColumnName
-                    ssr = ssr + 1
+                    arr2(0, col_index) = col.ColumnName
+                    col_index = col_index + 1
                 Next
-                Dim rrr As Integer = 1
+                Dim row_index As Integer = 1
                 For Each row2 As DataRow In dt.Rows
-                    For ssr = 0 To dt.Columns.Count - 1
-                        arr2(rrr, ssr) = row2.Item(ssr).ToString
+                    For col_index = 0 To dt.Columns.Count - 1
+                        arr2(row_index, col_index) = row2.Item(col_index).ToString
                     Next
-                    rrr = rrr + 1
-                    If numberofrows <> 0 AndAlso rrr > numberofrows Then
+                    row_index = row_index + 1
+                    If numberofrows <> 0 AndAlso row_index > numberofrows Then
                         Exit For
                     End If
                 Next
@@ -370,13 +370,13 @@ Public Class flatfile
     Public Shared Function return_xml_data(ByVal filename As String, ByVal numberofrows As Integer) As DataTable
         If File.Exists(filename) Then
             Dim s As New StreamReader(filename)
-            Dim z_sxml As String = s.ReadToEnd
+            Dim content As String = s.ReadToEnd
             s.Close()
-            Dim tstringj As New StringReader(z_sxml)
+            Dim content_reader As New StringReader(content)
             Dim dt As New DataTable
             Try
                 Dim ds = New DataSet
-                Dim xtr As New Xml.XmlTextReader(tstringj)
+                Dim xtr As New Xml.XmlTextReader(content_reader)
                 xtr.WhitespaceHandling = Xml.WhitespaceHandling.Significant
                 xtr.XmlResolver = Nothing
                 ds.ReadXml(xtr)
@@ -385,27 +385,27 @@ Public Class flatfile
                 Try
                     Dim doc As New System.Xml.XmlDocument()
                     doc.XmlResolver = Nothing
-                    doc.LoadXml(z_sxml)
+                    doc.LoadXml(content)
                     Dim a_int As Integer = 0
                     For Each _rown As Xml.XmlNode In doc.DocumentElement.ChildNodes
                         If a_int = 0 Then
-                            For Each gentnow As Xml.XmlNode In _rown
-                                dt.Columns.Add(gentnow.Name)
+                            For Each field As Xml.XmlNode In _rown
+                                dt.Columns.Add(field.Name)
                             Next
                         End If
-                        Dim s_ck As New List(Of String)
-                        For Each gentnow As Xml.XmlNode In _rown
-                            s_ck.Add(gentnow.InnerText)
+                        Dim field_values As New List(Of String)
+                        For Each field As Xml.XmlNode In _rown
+                            field_values.Add(field.InnerText)
                         Next
-                        dt.Rows.Add(s_ck.ToArray)
+                        dt.Rows.Add(field_values.ToArray)
                         a_int = a_int + 1
                     Next
                 Catch ex2 As Exception
                     Dim dbterror As New DataTable("ERROR")
                     dbterror.Columns.Add("ERROR")
-                    Dim ckl As New List(Of String)
-                    ckl.Add(ex2.Message.ToString)
-                    dbterror.Rows.Add(ckl.ToArray)
+                    Dim error_values As New List(Of String)
+                    error_values.Add(ex2.Message.ToString)
+                    dbterror.Rows.Add(error_values.ToArray)
                     Return dbterror
                 End Try
             End Try
@@ -437,9 +437,9 @@ Public Class flatfile
         Else
             Dim dbterror As New DataTable("ERROR")
             dbterror.Columns.Add("ERROR")
-            Dim ckl As New List(Of String)
-            ckl.Add("File Does Not Exist!")
-            dbterror.Rows.Add(ckl.ToArray)
+            Dim error_values As New List(Of String)
+            error_values.Add("File Does Not Exist!")
+            dbterror.Rows.Add(error_values.ToArray)
             Return dbterror
         End If
     End Function

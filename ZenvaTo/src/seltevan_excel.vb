@@ -49,12 +49,12 @@ Public Class seltevan_excel
             excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
-            Dim safe_to_update As Object = True
-            Dim upd_links As Object = True
+            Dim read_only As Object = True
+            Dim ignore_read_only_recommended As Object = True
             ' By position, the third Open argument is ReadOnly and the seventh is
-            ' IgnoreReadOnlyRecommended, whatever the local names say. The workbook therefore
-            ' opens read-only without the read-only prompt.
-            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, safe_to_update, Missing.Value, Missing.Value, Missing.Value, upd_links, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
+            ' IgnoreReadOnlyRecommended. The workbook therefore opens read-only without the
+            ' read-only prompt.
+            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, read_only, Missing.Value, Missing.Value, Missing.Value, ignore_read_only_recommended, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
             ' Worksheets is 1-based, so the loop runs from 1 to Count inclusive.
             For i = 1 To workbook.Worksheets.Count
                 workbooklist.Add(CType(workbook.Worksheets(i), Microsoft.Office.Interop.Excel.Worksheet).Name)
@@ -156,9 +156,9 @@ Public Class seltevan_excel
             excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
-            Dim safe_to_update As Object = True
-            Dim upd_links As Object = True
-            Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, safe_to_update, Missing.Value, Missing.Value, Missing.Value, upd_links, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
+            Dim read_only As Object = True
+            Dim ignore_read_only_recommended As Object = True
+            Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, read_only, Missing.Value, Missing.Value, Missing.Value, ignore_read_only_recommended, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
             Dim worksheet As Microsoft.Office.Interop.Excel.Worksheet = CType(workbook1.Worksheets(workbook), Microsoft.Office.Interop.Excel.Worksheet)
             Dim usedrowcount As Integer = worksheet.UsedRange.Rows.Count
             ' Keeps each fetched Value array to at most 200000 rows. On smaller sheets the block
@@ -172,7 +172,7 @@ Public Class seltevan_excel
 
             Dim data_table_added_successfully As Boolean
 
-            Dim datacoup As DataColumn
+            Dim new_column As DataColumn
             If usedrowcount < increaserowloopby Then
                 increaserowloopby = usedrowcount
             End If
@@ -206,25 +206,25 @@ Public Class seltevan_excel
                         ' blocks only add rows.
                         If data_table_added_successfully = False Then
                             For column = 1 To singlearea.Columns.Count
-                                datacoup = New DataColumn
+                                new_column = New DataColumn
                                 If hdrhastitles = True Then
-                                    datacoup.ColumnName = bfrvalues(1, column)
+                                    new_column.ColumnName = bfrvalues(1, column)
                                 Else
-                                    datacoup.ColumnName = column.ToString
+                                    new_column.ColumnName = column.ToString
                                 End If
                                 ' Duplicate names, compared trimmed, get the lowest free numeric
                                 ' suffix: a second "Name" becomes "Name1" and a third becomes
                                 ' "Name2".
-                                If get_column(exceltable, datacoup.ColumnName) Is Nothing = False Then
+                                If get_column(exceltable, new_column.ColumnName) Is Nothing = False Then
                                     colcount = 1
-                                    Do While get_column(exceltable, datacoup.ColumnName.Trim & colcount.ToString.Trim) Is Nothing = False
+                                    Do While get_column(exceltable, new_column.ColumnName.Trim & colcount.ToString.Trim) Is Nothing = False
                                         colcount = colcount + 1
                                     Loop
-                                    datacoup.ColumnName = datacoup.ColumnName.Trim & colcount.ToString.Trim
+                                    new_column.ColumnName = new_column.ColumnName.Trim & colcount.ToString.Trim
 
 
                                 End If
-                                exceltable.Columns.Add(datacoup)
+                                exceltable.Columns.Add(new_column)
                             Next
 
                             data_table_added_successfully = True
@@ -307,9 +307,9 @@ we_are_done:
             Dim dc As New DataColumn
             dc.ColumnName = "ERROR"
             badtable.Columns.Add(dc)
-            Dim ler As New List(Of String)
-            ler.Add("There was an error loading your EXCEL spreadsheet. If this is 2003 saved format (xls) make sure it does not exceed maximum limit of approximately 60000 rows. I was able to load: " & rownumber.ToString)
-            badtable.Rows.Add(ler.ToArray)
+            Dim error_values As New List(Of String)
+            error_values.Add("There was an error loading your EXCEL spreadsheet. If this is 2003 saved format (xls) make sure it does not exceed maximum limit of approximately 60000 rows. I was able to load: " & rownumber.ToString)
+            badtable.Rows.Add(error_values.ToArray)
             Return badtable
         End Try
     End Function
@@ -340,9 +340,9 @@ we_are_done:
             excel = New Microsoft.Office.Interop.Excel.ApplicationClass
             ' Turn off screen updating
             excel.ScreenUpdating = False
-            Dim safe_to_update As Object = True
-            Dim upd_links As Object = True
-            Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, safe_to_update, Missing.Value, Missing.Value, Missing.Value, upd_links, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
+            Dim read_only As Object = True
+            Dim ignore_read_only_recommended As Object = True
+            Dim workbook1 As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Open(excel_filename, Missing.Value, read_only, Missing.Value, Missing.Value, Missing.Value, ignore_read_only_recommended, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value, Missing.Value)
             Dim usedrowcount As Integer = CType(workbook1.Worksheets(workbook), Microsoft.Office.Interop.Excel.Worksheet).UsedRange.Rows.Count
             ' ReDim Preserve can change only the last dimension. The row count is therefore fixed
             ' here, and only the column count is widened once values are known. It is the rows a

@@ -18,23 +18,23 @@ Public Class util
     ''' </summary>
     Shared Function remove_punctuation_and_unprintable(ByVal instr As String) As String
         Dim outstr As String = instr
-        Dim regction = "[^a-zA-Z0-9]"
-        Dim reg As New Regex(regction, RegexOptions.Compiled)
+        Dim pattern = "[^a-zA-Z0-9]"
+        Dim reg As New Regex(pattern, RegexOptions.Compiled)
         outstr = reg.Replace(outstr, " ")
         Return outstr
     End Function
     Shared Function remove_digits(ByVal instr As String) As String
         Dim outstr As String = instr
-        Dim regction = "\d"
-        Dim reg As New Regex(regction, RegexOptions.Compiled)
+        Dim pattern = "\d"
+        Dim reg As New Regex(pattern, RegexOptions.Compiled)
         outstr = reg.Replace(outstr, " ")
         Return outstr
     End Function
     Shared Function remove_letters(ByVal instr As String) As String
         Dim outstr As String = instr
         ' \D matches every non-digit, so only digits survive. For example, "a1b2" becomes " 1 2".
-        Dim regction = "\D"
-        Dim reg As New Regex(regction, RegexOptions.Compiled)
+        Dim pattern = "\D"
+        Dim reg As New Regex(pattern, RegexOptions.Compiled)
         outstr = reg.Replace(outstr, " ")
         Return outstr
     End Function
@@ -123,8 +123,8 @@ Public Class util
     ''' </summary>
     Shared Function remove_consecutive_blanks(ByVal instr As String) As String
         Dim outstr As String = instr
-        Dim regction = " +"
-        Dim reg As New Regex(regction, RegexOptions.IgnoreCase)
+        Dim pattern = " +"
+        Dim reg As New Regex(pattern, RegexOptions.IgnoreCase)
         outstr = reg.Replace(outstr, " ")
         Return outstr
     End Function
