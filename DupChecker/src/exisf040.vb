@@ -112,10 +112,7 @@ Public Class exisf040
     Private user_modifiedField As String
     Private worksheetField As String
     Private worksheet_columnsField As String
-    ''' <summary>
-    ''' The field name is used as it stands; it is exposed as trackball_field.
-    ''' </summary>
-    Private worksheet_trackballFeidl As Int32
+    Private trackball_fieldField As Int32
     ' ADDITIONAL MEMBERS NOT FOUND IN LOG_EF40:
     Private _search_value As String
     Private _odbc_type_selection As Char
@@ -442,11 +439,11 @@ Public Class exisf040
 
     Public Property trackball_field() As Int32
         Get
-            Return Me.worksheet_trackballFeidl
+            Return Me.trackball_fieldField
         End Get
         Set(value As Int32)
-            If (Me.worksheet_trackballFeidl.Equals(value) <> True) Then
-                Me.worksheet_trackballFeidl = value
+            If (Me.trackball_fieldField.Equals(value) <> True) Then
+                Me.trackball_fieldField = value
 
             End If
         End Set

@@ -35,11 +35,7 @@ Public Class exisf040
     Dim user_modifiedField As String
     Dim worksheetField As String
     Dim worksheet_columnsField As String
-    ''' <summary>
-    ''' Backs trackball_field. The field and the property have different names, so search for both
-    ''' when renaming.
-    ''' </summary>
-    Dim worksheet_trackballFeidl As Integer
+    Dim trackball_fieldField As Integer
     Dim _search_value As String
     Dim _odbc_type_selection As Char
     Dim _output_type As Char
@@ -365,15 +361,15 @@ Public Class exisf040
     End Property
 
     ''' <summary>
-    ''' Reads and writes worksheet_trackballFeidl.
+    ''' Reads and writes trackball_fieldField.
     ''' </summary>
     Public Property trackball_field() As Integer
         Get
-            Return Me.worksheet_trackballFeidl
+            Return Me.trackball_fieldField
         End Get
         Set(ByVal value As Integer)
-            If (Me.worksheet_trackballFeidl.Equals(value) <> True) Then
-                Me.worksheet_trackballFeidl = value
+            If (Me.trackball_fieldField.Equals(value) <> True) Then
+                Me.trackball_fieldField = value
 
             End If
         End Set

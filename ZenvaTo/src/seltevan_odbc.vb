@@ -117,84 +117,84 @@ Public Class seltevan_odbc
 
   End Function
   Public Shared Function get_odbc_connection(ByVal seltevan_connection As exisf040) As OdbcConnection
-    Dim dsn As New OdbcConnection
+    Dim odbc_connection As New OdbcConnection
     ' Type O is a named DSN, P a PostgreSQL server, and A an Access file path in Dbq. Any other
     ' type returns a connection with no connection string, so Open fails inside the caller's Try.
     If seltevan_connection.type = "O" Then
-      dsn = New OdbcConnection("dsn=" & seltevan_connection.dsn.Trim)
+      odbc_connection = New OdbcConnection("dsn=" & seltevan_connection.dsn.Trim)
       ' Uid and Pwd are added only when both are filled; otherwise only the DSN name is sent.
       If Not String.IsNullOrEmpty(seltevan_connection.password.Trim) AndAlso Not String.IsNullOrEmpty(seltevan_connection.user_id.Trim) Then
-        dsn.ConnectionString = dsn.ConnectionString.Trim & ";Uid=" & seltevan_connection.user_id.Trim & ";Pwd=" & seltevan_connection.password.Trim
+        odbc_connection.ConnectionString = odbc_connection.ConnectionString.Trim & ";Uid=" & seltevan_connection.user_id.Trim & ";Pwd=" & seltevan_connection.password.Trim
       End If
     ElseIf seltevan_connection.type = "P" Then
-      dsn = New OdbcConnection("Driver={PostgreSQL Unicode};Server=" & seltevan_connection.server.Trim & ";Port=" + seltevan_connection.port.Trim + ";Database=" & seltevan_connection.database.Trim & ";uid=" & seltevan_connection.user_id.Trim & ";Pwd=" & seltevan_connection.password.Trim)
+      odbc_connection = New OdbcConnection("Driver={PostgreSQL Unicode};Server=" & seltevan_connection.server.Trim & ";Port=" + seltevan_connection.port.Trim + ";Database=" & seltevan_connection.database.Trim & ";uid=" & seltevan_connection.user_id.Trim & ";Pwd=" & seltevan_connection.password.Trim)
       If seltevan_connection.ssl Then
-        dsn.ConnectionString = dsn.ConnectionString.Trim & ";SSL=true;sslmode=require;"
+        odbc_connection.ConnectionString = odbc_connection.ConnectionString.Trim & ";SSL=true;sslmode=require;"
       End If
     ElseIf seltevan_connection.type = "A" Then
-      dsn = New OdbcConnection("Driver={Microsoft Access Driver (*.mdb, *.accdb)};Dbq=" & seltevan_connection.database.Trim & "; Uid=Admin;Pwd=" & seltevan_connection.password.Trim & ";")
+      odbc_connection = New OdbcConnection("Driver={Microsoft Access Driver (*.mdb, *.accdb)};Dbq=" & seltevan_connection.database.Trim & "; Uid=Admin;Pwd=" & seltevan_connection.password.Trim & ";")
 
       If seltevan_connection.ssl Then
-        dsn.ConnectionString = dsn.ConnectionString.Trim & ";SSL=true;sslmode=require;"
+        odbc_connection.ConnectionString = odbc_connection.ConnectionString.Trim & ";SSL=true;sslmode=require;"
       End If
     End If
-    Return dsn
+    Return odbc_connection
   End Function
 
   Public Shared Function return_odbc_schema_tables(ByVal seltevan_connection As exisf040, ByVal tabletype As String) As DataTable
-    Dim dsn As OdbcConnection
+    Dim odbc_connection As OdbcConnection
     Dim myDT As New DataTable
     Try
-      dsn = get_odbc_connection(seltevan_connection)
+      odbc_connection = get_odbc_connection(seltevan_connection)
       ' ConnectionTimeout is in seconds and must be set before Open.
-      dsn.ConnectionTimeout = 999
-      dsn.Open()
+      odbc_connection.ConnectionTimeout = 999
+      odbc_connection.Open()
 
-      myDT = dsn.GetSchema(tabletype)
-      dsn.Close()
-      dsn = Nothing
+      myDT = odbc_connection.GetSchema(tabletype)
+      odbc_connection.Close()
+      odbc_connection = Nothing
     Catch ex As Exception
-      dsn = Nothing
+      odbc_connection = Nothing
     End Try
     Return myDT
   End Function
   Public Shared Function return_ss_schema_tables(ByVal seltevan_connection As exisf040, ByVal tabletype As String) As DataTable
     Dim mySA As SqlClient.SqlDataAdapter
-    Dim dsn As SqlClient.SqlConnection
+    Dim ss_connection As SqlClient.SqlConnection
     Dim myDT As New DataTable
     Try
-      dsn = get_ss_connection(seltevan_connection)
+      ss_connection = get_ss_connection(seltevan_connection)
       ' Only the exact lowercase words are mapped. Anything else is sent upper-cased as the
       ' TABLE_TYPE value.
       If tabletype = "tables" Then tabletype = "BASE TABLE"
       If tabletype = "views" Then tabletype = "VIEW"
 
-      dsn.Open()
+      ss_connection.Open()
       ' NOLOCK reads without shared locks and can return uncommitted rows.
-      mySA = New SqlClient.SqlDataAdapter("select  * from    INFORMATION_SCHEMA.TABLES   WITH (NOLOCK)  WHERE TABLE_TYPE = @table_type", dsn)
+      mySA = New SqlClient.SqlDataAdapter("select  * from    INFORMATION_SCHEMA.TABLES   WITH (NOLOCK)  WHERE TABLE_TYPE = @table_type", ss_connection)
       mySA.SelectCommand.Parameters.AddWithValue("@table_type", tabletype.ToUpper)
       ' 0 removes the command time limit.
       mySA.SelectCommand.CommandTimeout = 0
       mySA.Fill(myDT)
-      dsn.Close()
-      dsn = Nothing
+      ss_connection.Close()
+      ss_connection = Nothing
     Catch ex As Exception
-      dsn = Nothing
+      ss_connection = Nothing
     End Try
     Return myDT
   End Function
   Public Shared Function return_access_schema_tables(ByVal seltevan_connection As exisf040, ByVal tabletype As String) As DataTable
-    Dim dsn As OdbcConnection
+    Dim odbc_connection As OdbcConnection
     Dim myDT As New DataTable
     Try
-      dsn = get_odbc_connection(seltevan_connection)
-      dsn.ConnectionTimeout = 999
-      dsn.Open()
-      myDT = dsn.GetSchema(tabletype)
-      dsn.Close()
-      dsn = Nothing
+      odbc_connection = get_odbc_connection(seltevan_connection)
+      odbc_connection.ConnectionTimeout = 999
+      odbc_connection.Open()
+      myDT = odbc_connection.GetSchema(tabletype)
+      odbc_connection.Close()
+      odbc_connection = Nothing
     Catch ex As Exception
-      dsn = Nothing
+      odbc_connection = Nothing
     End Try
     Return myDT
   End Function
@@ -339,15 +339,15 @@ Public Class seltevan_odbc
                                           ByVal number_of_rows As Integer,
                                           ByVal testonly As Boolean) As DataTable
     Dim mydt As New DataTable("odbc")
-    Dim dsn As OdbcConnection
+    Dim odbc_connection As OdbcConnection
     Dim trans As OdbcTransaction
     Try
-      dsn = get_odbc_connection(seltevan_connection)
+      odbc_connection = get_odbc_connection(seltevan_connection)
       ' 99 seconds applies to opening only, and the command keeps its default timeout.
-      dsn.ConnectionTimeout = 99
-      dsn.Open()
+      odbc_connection.ConnectionTimeout = 99
+      odbc_connection.Open()
 
-      trans = dsn.BeginTransaction
+      trans = odbc_connection.BeginTransaction
       'excecute sql now
       If Not (String.IsNullOrEmpty(seltevan_connection.table_name) And seltevan_connection.ODBC_type_selection = "T") Or Not (String.IsNullOrEmpty(seltevan_connection.sql_text.Trim) And seltevan_connection.ODBC_type_selection = "T") Then
         Dim counter As Integer
@@ -357,13 +357,13 @@ Public Class seltevan_odbc
         Dim s_mycommand As New OdbcCommand
         Select Case seltevan_connection.ODBC_type_selection
           Case "T"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = "SELECT * from " & seltevan_connection.table_name.Trim
           Case "S"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = seltevan_connection.sql_text
           Case "V"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = "SELECT * from " & seltevan_connection.table_name.Trim
         End Select
 
@@ -415,7 +415,7 @@ Public Class seltevan_odbc
 
       End If
     Catch ex As Exception
-      If dsn IsNot Nothing Then dsn.Close()
+      If odbc_connection IsNot Nothing Then odbc_connection.Close()
       Dim error_message As New DataTable("ERROR")
       error_message.Columns.Add("ERROR")
       Dim values As New List(Of String)
@@ -445,8 +445,8 @@ Public Class seltevan_odbc
       End Try
 
     End If
-    dsn.Close()
-    dsn = Nothing
+    odbc_connection.Close()
+    odbc_connection = Nothing
 
     Return mydt
   End Function
@@ -559,15 +559,15 @@ Public Class seltevan_odbc
                                           ByVal number_of_rows As Integer,
                                           ByVal testonly As Boolean) As String(,)
     Dim str(,) As String
-    Dim dsn As OdbcConnection
+    Dim odbc_connection As OdbcConnection
     Dim trans As OdbcTransaction
     Try
-      dsn = get_odbc_connection(seltevan_connection)
-      dsn.ConnectionTimeout = 99
-      dsn.Open()
+      odbc_connection = get_odbc_connection(seltevan_connection)
+      odbc_connection.ConnectionTimeout = 99
+      odbc_connection.Open()
 
       Dim mylist2D = New List(Of List(Of String))
-      trans = dsn.BeginTransaction
+      trans = odbc_connection.BeginTransaction
       'excecute sql now
       If Not (String.IsNullOrEmpty(seltevan_connection.table_name) And seltevan_connection.ODBC_type_selection = "T") Or Not (String.IsNullOrEmpty(seltevan_connection.sql_text.Trim) And seltevan_connection.ODBC_type_selection = "T") Then
 
@@ -576,13 +576,13 @@ Public Class seltevan_odbc
         Dim s_mycommand As New OdbcCommand
         Select Case seltevan_connection.ODBC_type_selection
           Case "T"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = "SELECT * from " & seltevan_connection.table_name.Trim
           Case "S"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = seltevan_connection.sql_text
           Case "V"
-            s_mycommand.Connection = dsn
+            s_mycommand.Connection = odbc_connection
             s_mycommand.CommandText = "SELECT * from " & seltevan_connection.table_name.Trim
         End Select
 
@@ -635,7 +635,7 @@ Public Class seltevan_odbc
 
       End If
     Catch ex As Exception
-      If dsn IsNot Nothing Then dsn.Close()
+      If odbc_connection IsNot Nothing Then odbc_connection.Close()
       ReDim str(0, 1)
       str(0, 0) = "ERROR"
       str(0, 1) = ex.Message
@@ -663,8 +663,8 @@ Public Class seltevan_odbc
       End Try
 
     End If
-    dsn.Close()
-    dsn = Nothing
+    odbc_connection.Close()
+    odbc_connection = Nothing
     Return str
   End Function
 
@@ -672,11 +672,11 @@ Public Class seltevan_odbc
     Dim dt As New DataTable("names")
     Dim mySA As SqlClient.SqlDataAdapter
     Try
-      Dim dsn As SqlClient.SqlConnection = get_ss_connection(seltevan_connection, True)
-      dsn.Open()
-      mySA = New SqlClient.SqlDataAdapter("SELECT [name] FROM master.dbo.sysdatabases WHERE dbid > 6 ", dsn)
+      Dim ss_connection As SqlClient.SqlConnection = get_ss_connection(seltevan_connection, True)
+      ss_connection.Open()
+      mySA = New SqlClient.SqlDataAdapter("SELECT [name] FROM master.dbo.sysdatabases WHERE dbid > 6 ", ss_connection)
       mySA.Fill(dt)
-      dsn.Close()
+      ss_connection.Close()
       Return dt
     Catch ex As Exception
       MsgBox(ex.Message)
