@@ -171,9 +171,9 @@ Public Class acl
         Dim lst_acl_tables As List(Of acl_class)
         Dim entry As String
         Dim fil_reader As StreamReader
-        Dim route As Char()
+        Dim record_buffer As Char()
         Dim starting_position As Integer
-        Dim tmp_que1 As String
+        Dim acl_table_name As String
         Dim record_counter As Integer
 
         Try
@@ -190,8 +190,8 @@ Public Class acl
             starting_position = 1
             ' The Any check above guarantees a match, so FirstOrDefault is not Nothing here. With
             ' duplicate entries the first one wins.
-            tmp_que1 = lst_acl_tables.FirstOrDefault(Function(p) p.table_file_name.Trim = filename.Trim).table_name.Trim
-            lst_acl_columns = return_acl_columns(tmp_que1, acl_dictionary)
+            acl_table_name = lst_acl_tables.FirstOrDefault(Function(p) p.table_file_name.Trim = filename.Trim).table_name.Trim
+            lst_acl_columns = return_acl_columns(acl_table_name, acl_dictionary)
 
 
             'The code below calculates the length of the record and creates columns in datatable
@@ -206,28 +206,28 @@ Public Class acl
 
             fil_reader = New StreamReader(filname_with_dir)
             ' ReDim with an upper bound allocates one extra element, which Read never fills.
-            ReDim route(length_of_each_record)
+            ReDim record_buffer(length_of_each_record)
             record_counter = 0
-            Dim track As String
-            Dim rowid As Integer
+            Dim record_text As String
+            Dim char_index As Integer
             While Not fil_reader.EndOfStream
                 ' Cleared first, so a short last record keeps nothing of the one before it. With
                 ' no columns the width is 0, nothing is read and the loop ends.
-                Array.Clear(route, 0, route.Length)
-                If fil_reader.Read(route, 0, length_of_each_record) = 0 Then Exit While
+                Array.Clear(record_buffer, 0, record_buffer.Length)
+                If fil_reader.Read(record_buffer, 0, length_of_each_record) = 0 Then Exit While
 
-                track = New String(route)
-                track = Encoding.ASCII.GetString(Encoding.Unicode.GetBytes(route))
+                record_text = New String(record_buffer)
+                record_text = Encoding.ASCII.GetString(Encoding.Unicode.GetBytes(record_buffer))
 
                 Dim lst As New List(Of String)
                 starting_position = 1
                 For Each acl_col In lst_acl_columns
                     entry = ""
-                    For rowid = starting_position - 1 To starting_position - 1 + acl_col.acl_ending_position - 1
+                    For char_index = starting_position - 1 To starting_position - 1 + acl_col.acl_ending_position - 1
                         ' Characters with code 0 are left out, so unfilled buffer slots add
                         ' nothing to the value.
-                        If Asc(route(rowid)) > 0 Then
-                            entry = entry & route(rowid)
+                        If Asc(record_buffer(char_index)) > 0 Then
+                            entry = entry & record_buffer(char_index)
                         End If
                     Next
                     lst.Add(entry.Trim)
@@ -278,9 +278,9 @@ go_back:
         Dim lst_acl_tables As List(Of acl_class)
         Dim entry As String
         Dim fil_reader As StreamReader
-        Dim route As Char()
+        Dim record_buffer As Char()
         Dim starting_position As Integer
-        Dim tmp_que1 As String
+        Dim acl_table_name As String
         Dim record_counter As Integer
         Dim namearray = New List(Of List(Of String))
         Dim number_of_acl_columns As Integer
@@ -301,8 +301,8 @@ go_back:
             Dim row_id As Integer
             starting_position = 1
             row_id = 1
-            tmp_que1 = lst_acl_tables.FirstOrDefault(Function(p) p.table_file_name.Trim = filename.Trim).table_name.Trim
-            lst_acl_columns = return_acl_columns(tmp_que1, acl_dictionary)
+            acl_table_name = lst_acl_tables.FirstOrDefault(Function(p) p.table_file_name.Trim = filename.Trim).table_name.Trim
+            lst_acl_columns = return_acl_columns(acl_table_name, acl_dictionary)
 
             Dim length_of_each_record As Integer = 0
             number_of_acl_columns = 0
@@ -315,21 +315,21 @@ go_back:
             namearray.Add(list_of_column_names)
 
             fil_reader = New StreamReader(filname_with_dir)
-            ReDim route(length_of_each_record)
+            ReDim record_buffer(length_of_each_record)
             record_counter = 0
             number_of_acl_columns = 1
             While Not fil_reader.EndOfStream
                 ' As in return_acl_data: no stale characters, and no endless loop at width 0.
-                Array.Clear(route, 0, route.Length)
-                If fil_reader.Read(route, 0, length_of_each_record) = 0 Then Exit While
+                Array.Clear(record_buffer, 0, record_buffer.Length)
+                If fil_reader.Read(record_buffer, 0, length_of_each_record) = 0 Then Exit While
                 starting_position = 1
                 number_of_acl_columns = 0
                 Dim lst As New List(Of String)
                 For Each acl_col In lst_acl_columns
                     entry = ""
-                    For rowid = starting_position - 1 To starting_position - 1 + acl_col.acl_ending_position - 1
-                        If Asc(route(rowid)) > 0 Then
-                            entry = entry & route(rowid)
+                    For char_index = starting_position - 1 To starting_position - 1 + acl_col.acl_ending_position - 1
+                        If Asc(record_buffer(char_index)) > 0 Then
+                            entry = entry & record_buffer(char_index)
                         End If
                     Next
                     lst.Add(entry.Trim)
